@@ -1,0 +1,19 @@
+using OpenWorld.Adapter.BdeImpl;
+
+public class ActivityEngineerIterator : BdeIterator
+{
+  public ActivityEngineerIterator()
+  {
+  }
+
+  public ActivityEngineer NextElement()
+  {
+    return ((ActivityEngineer)_nextElement());
+  }
+
+  protected override BusinessDataEntity _createBde()
+  {
+    ActivityEngineer bde = new ActivityEngineer();
+    return bde;
+  }
+}
