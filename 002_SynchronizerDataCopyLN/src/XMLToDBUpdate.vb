@@ -1416,7 +1416,7 @@ Public Class XMLToDBUpdate
 
                     Else
                         If sPreviousTableName = sCurrentTableName Then
-                            oChangedDataVOM.SelectSingleNode("VOMasterData/" & sCurrentTableName & "/" & sManipulationLevel).Attributes.InsertBefore(GetAttribute(oChangedDataVOM, sDBFieldName, sDBFieldValue), oChangedDataVOM.SelectSingleNode("VOMasterData/" & sCurrentTableName & "/" & sManipulationLevel).Attributes.Item("GENDATE"))
+                            oChangedDataVOM.SelectSingleNode("VOMasterData/" & sCurrentTableName & "/" & sManipulationLevel).Attributes.InsertBefore(GetAttribute(oChangedDataVOM, sDBFieldName, sDBFieldValue), oChangedDataVOM.SelectSingleNode("VOMasterData/" & sCurrentTableName & "/" & sManipulationLevel).Attributes.ItemOf("GENDATE"))
                         End If
                     End If
 
@@ -1955,7 +1955,7 @@ Public Class XMLToDBUpdate
         Dim sWriteToSQLFile As String
         Dim bReturnValue As Boolean = False
         Try
-            sRegistryMachineKeyPath = "SOFTWARE\SolraLio\Infor ERP LN Service Synchronizer"
+            sRegistryMachineKeyPath = "SOFTWARE\SolraLio\CyraFen LN Service Synchronizer"
             oRegistryMachineKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(sRegistryMachineKeyPath, True)
 
             sWriteToSQLFile = oRegistryMachineKey.GetValue("WriteSQL", "")
