@@ -278,9 +278,7 @@ ErrHnd:
         End If
         OdbcExecuteNonQuery(sSql)
 
-        ' Only setting the flag marks the related tables for update. Clearing it touches only
-        ' tstables.
-        If bSetUnset Then SetUpdateFlags(TableList(iCurrRec).ERPTableID)
+        ' The related tables are marked for update by HandleSynchronizing, before a full list only.
 
         dbCmd = Nothing
         Exit Sub
@@ -332,7 +330,6 @@ ErrHnd:
         Dim currentMethod As MethodBase = MethodInfo.GetCurrentMethod()
         Dim sMsg As String = "Error at " & currentMethod.Name & " " & Err.Description
         WriteErrorToLogfile(sMsg, 5, False)
-        readerObj.Close()
     End Sub
 
     Private Function GetRequestCommandLine(ByVal sBDEtype As String, ByVal iTableID As Integer, _
@@ -451,4 +448,223 @@ ErrHnd:
         WriteErrorToLogfile(sMsg2, 5, False)
         Return bRetVal
     End Function
+
+#Region "Database"
+
+    Public Function getOdbcDataReaderObject(ByVal sSql As String) As OdbcDataReader
+        Dim oCmd As New OdbcCommand(sSql, g_oBssConn)
+        Return oCmd.ExecuteReader()
+    End Function
+
+    ' A NULL or missing value gives "".
+    Public Function getOdbcExecuteScalarObject(ByVal sSql As String) As String
+        Dim oCmd As New OdbcCommand(sSql, g_oBssConn)
+        Return Convert.ToString(oCmd.ExecuteScalar())
+    End Function
+
+    ' Raises on failure: ConnectionActive reads Err.Number after it.
+    Public Function OdbcExecuteNonQuery(ByVal sSql As String) As Integer
+        Dim oCmd As New OdbcCommand(sSql, g_oBssConn)
+        Return oCmd.ExecuteNonQuery()
+    End Function
+
+    Public Function QuotedString(ByVal sValue As String) As String
+        Return "N'" & Replace(sValue, "'", "''") & "'"
+    End Function
+
+    Public Function GetTableData(ByVal sTableName As String) As DataTable
+        Dim oTable As New DataTable
+        Dim oAdapter As New OdbcDataAdapter("SELECT * FROM " & sTableName, g_oBssConn)
+        oAdapter.Fill(oTable)
+        Return oTable
+    End Function
+
+#End Region
+
+#Region "Login and settings"
+
+    ''' <summary>
+    ''' Keeps the connection of this login under the program's HKLM key, where the other programs
+    ''' of the satellite (bssref.exe) read it. The password is not stored.
+    ''' </summary>
+    Public Sub SaveParameters(ByVal cn As OdbcConnection)
+        Try
+            Dim oKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\SolraLio\CyraFen LN Service Synchronizer")
+            oKey.SetValue("dsn", PC.dsn)
+            oKey.SetValue("user", PC.user)
+            oKey.SetValue("database", cn.Database)
+            oKey.SetValue("ldbp", CStr(PC.ldbp))
+            oKey.SetValue("DBMachineName", PC.DBMachineName)
+            oKey.Close()
+        Catch ex As Exception
+            WriteErrorToLogfile("Error at SaveParameters " & ex.Message, 5, False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The company that the OpenWorld directory holds for the bus component ("cn=..., ..."). An
+    ''' unknown component raises, which IsProperBowLink reports.
+    ''' </summary>
+    Public Function GetCompanyNumberFromOWDirectory(ByVal sBusComponent As String) As Integer
+        Dim oDirectory As Object = CreateObject("OpenWorld.Directory")
+        Return oDirectory.GetCompanyNumber(sBusComponent)
+    End Function
+
+    ' Only these applications run the Java server.
+    Public Function IsLNApplication(ByVal sSatelliteAppln As String) As Boolean
+        Return sSatelliteAppln = "1028" Or sSatelliteAppln = "4009"
+    End Function
+
+    ' This program carries the LN back end only.
+    Public Function GetERPBackendVersion() As Integer
+        Return BACKEND_LN
+    End Function
+
+    ' Oracle only: the ODBC data source's server name is the TNS name that the Java server takes.
+    Public Function getTNSName(ByVal sDsn As String, ByVal sUser As String, ByVal sPwd As String) As String
+        Dim cn As New OdbcConnection("DSN=" & sDsn & ";UID=" & sUser & ";PWD=" & sPwd & ";")
+        cn.Open()
+        getTNSName = cn.DataSource
+        cn.Close()
+    End Function
+
+    ' lutm is stored in UTC for 4009 and 4010.
+    Public Function GetLUTMInLocal(ByVal dLUTM As Date) As Date
+        Return Date.SpecifyKind(dLUTM, DateTimeKind.Utc).ToLocalTime()
+    End Function
+
+#End Region
+
+#Region "Data copy"
+
+    Private Structure TableRequest
+        Dim sKey As String
+        Dim iMethod As Integer
+        Dim iTableID As Integer
+    End Structure
+
+    ' Filled by console, schedule and remote callers; the serial timer takes one request a tick.
+    Private oTableRequestQueue As New System.Collections.Generic.Queue(Of TableRequest)
+
+    ''' <summary>
+    ''' Queues a copy request. iMethod: 0 un-publish changes, 1 publish list, 2 publish changes.
+    ''' iTableID 128 stands for all tables. lRequestID: -1 console or schedule, 0 synchronize all,
+    ''' above 0 a remote request, whose table is then marked Started.
+    ''' </summary>
+    Public Sub TriggerDataCopyJob(ByVal iTableID As Integer, ByVal iMethod As Integer, ByVal lRequestID As Integer, ByVal sKey As String)
+        Dim oRequest As TableRequest
+        Dim sErr As String = ""
+
+        ' An empty key reads as an empty queue, so a request without one is keyed by its table.
+        If Len(sKey) = 0 Then sKey = CStr(iTableID)
+        oRequest.sKey = sKey : oRequest.iMethod = iMethod : oRequest.iTableID = iTableID
+        SyncLock oTableRequestQueue
+            oTableRequestQueue.Enqueue(oRequest)
+        End SyncLock
+        If lRequestID > 0 Then UpdateStatusByTable(lRequestID, iTableID, clsMessHandler.TABLE_STATUS.Started, sErr)
+    End Sub
+
+    ' sKey comes back empty when no request waits.
+    Public Sub GetNextRequestFromTableRequestQueue(ByRef sKey As String, ByRef iMethod As Integer, ByRef iTableID As Integer)
+        SyncLock oTableRequestQueue
+            sKey = ""
+            If oTableRequestQueue.Count = 0 Then Exit Sub
+            Dim oRequest As TableRequest = oTableRequestQueue.Dequeue()
+            sKey = oRequest.sKey : iMethod = oRequest.iMethod : iTableID = oRequest.iTableID
+        End SyncLock
+    End Sub
+
+    Public Sub ClearTableRequestQueue()
+        SyncLock oTableRequestQueue
+            oTableRequestQueue.Clear()
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Runs one queued request: marks the table in use (the serial timer waits for it), flags its
+    ''' rows before a full list only, calls the publish tool and starts the timeout. Un-publish
+    ''' sends no data back, so its in-use flag is cleared when the tool returns.
+    ''' </summary>
+    Public Sub HandleSynchronizing(ByVal sKey As String, ByVal iMethod As Integer, ByVal iTableID As Integer)
+        On Error GoTo ErrHnd
+        Dim sCmd As String
+
+        If Not CheckBusComponentStatus(TableList(iTableID).clientBC) Then
+            WriteToMessageBox(TimeOfDay, "Client bus component " & TableList(iTableID).clientBC & " of BDE " & TableList(iTableID).ERPTableID & " is not active.", MESSAGE_TYPE.FALUIRE_OR_ERROR)
+            Exit Sub
+        End If
+        ToggleInUseFlag(iTableID, True)
+        ' Rows still flagged when the list ends are deleted, so only a full list may flag them.
+        If iMethod = 1 Then SetUpdateFlags(TableList(iTableID).ERPTableID)
+
+        sCmd = buildCommandLineForLN(iMethod, iTableID)
+        If sCmd Is Nothing Then
+            BuildCommandLineForCalendar()
+        Else
+            ExecuteBatch(sCmd)
+        End If
+        WriteToMessageBox(TimeOfDay, getMethodLable(iMethod) & " requested for BDE: " & TableList(iTableID).ERPTableID & ".", MESSAGE_TYPE.INFORMATION)
+
+        If iMethod = 0 Then
+            ToggleInUseFlag(iTableID, False)
+            Exit Sub
+        End If
+        UpdateSyncStatus(iTableID, SyncStatus.ssStarted)
+        iCurrentFullSyncTableID = iTableID
+        TableList(iTableID).IsSyncAlive = True
+        TableList(iTableID).TimeOutTickCounter = 0
+        Exit Sub
+ErrHnd:
+        WriteErrorToLogfile("Error at HandleSynchronizing " & Err.Description, 5, False)
+        ' Nothing comes back from a request that did not run: free the serial queue.
+        ToggleInUseFlag(iTableID, False)
+    End Sub
+
+    ' Table 215 under implementation type "0" gets no command line from buildCommandLineForLN:
+    ' its calendar list is requested here.
+    Public Sub BuildCommandLineForCalendar()
+        Dim sLogPath As String = ""
+        If PC.SatelliteAppln = "1028" Then sLogPath = PC.logdirectory & "\ServiceScheduler"
+        If PC.SatelliteAppln = "4009" Then sLogPath = PC.logdirectory & "\MobileService"
+        ExecuteBatch(GetRequestCommandLine("BOLBOR", 215, 1, sLogPath))
+    End Sub
+
+    ''' <summary>
+    ''' Status events of XMLToDBUpdate for a BDE, handled on the UI thread: PBEVENT a list batch with
+    ''' more to come, PLLASTBATCH its last batch, SYNEND the end of the copy, UPDTM lutm written,
+    ''' WTMB LastPL written (lists only).
+    ''' </summary>
+    Public Sub DoUpdateEventsForLN(ByVal sBDE As String, ByVal sEvent As String)
+        If oConsole.InvokeRequired Then
+            oConsole.Invoke(New Action(Of String, String)(AddressOf DoUpdateEventsForLN), sBDE, sEvent)
+            Exit Sub
+        End If
+        Dim iTableID As Integer = oConsole.GetTableIDByERPTableID(sBDE, PC.SatelliteAppln)
+        If iTableID = 0 Then Exit Sub
+
+        Select Case sEvent
+            Case "PBEVENT", "PLLASTBATCH"
+                ' A batch arrived: the sync is alive.
+                TableList(iTableID).TimeOutTickCounter = 0
+                If sEvent = "PLLASTBATCH" Then WriteToMessageBox(TimeOfDay, "Last batch received for BDE: " & sBDE & ".", MESSAGE_TYPE.INFORMATION)
+            Case "SYNEND"
+                ' UpdateSyncStatus also ends the timeout of this table.
+                ToggleInUseFlag(iTableID, False)
+                UpdateSyncStatus(iTableID, SyncStatus.ssCompleted)
+                WriteToMessageBox(TimeOfDay, "Sync completed for BDE: " & sBDE & ".", MESSAGE_TYPE.SUCESS_GREEN)
+            Case "UPDTM"
+                ' The time XMLToDBUpdate writes to lutm (UTC for 4009).
+                If PC.SatelliteAppln = "4009" Then TableList(iTableID).LastSyncDate = Date.UtcNow Else TableList(iTableID).LastSyncDate = Now
+            Case "WTMB"
+                TableList(iTableID).LastPL = Now
+        End Select
+
+        ' A table shows its details, a group node the grid of its tables.
+        If g_lCurrRecord = iTableID Then oConsole.show_Framedetails_info()
+        Dim oNode As TreeNode = oConsole.TreeTables.SelectedNode
+        If g_lCurrRecord = 0 And oNode IsNot Nothing Then oConsole.ShowGridInfo(oNode)
+    End Sub
+
+#End Region
+
 End Module

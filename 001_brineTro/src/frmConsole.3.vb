@@ -3,20 +3,8 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class frmConsole
-	Inherits System.Windows.Forms.Form
-	Friend WithEvents txtMessageBoxRTF As System.Windows.Forms.RichTextBox
-	Friend WithEvents MnuDataXML As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents MnuRetainDataXML As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents MnuClearDataXML As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents optionCompletedOrders As System.Windows.Forms.RadioButton
-	Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
-	Friend WithEvents mnuRetainDataSQL As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents mnuClearDataSQL As System.Windows.Forms.ToolStripMenuItem
-	Friend WithEvents txtSyncTimeout As System.Windows.Forms.TextBox
-	Friend WithEvents lblSyncTimeout As System.Windows.Forms.Label
 	
 	
-	Private WithEvents DefineSchedules As frmSchedule
 	
 
 	

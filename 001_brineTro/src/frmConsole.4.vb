@@ -6,46 +6,23 @@ Imports vb = Microsoft.VisualBasic
 Imports System.Windows.Forms
 
 Partial Public Class frmConsole
-    Inherits System.Windows.Forms.Form
 
     '***************CONSOLE FORM CONSTANTS BEGINS HERE*********************************
 
-    Const FRAME_TO_BOTTOM_GAP As Integer = 100
 
     '************CASE CONSTANTS FOR NEXT INCREMENTAL SYNCH RECORD***********************
-    Const SYNCHRONIZE_ALL_ESR_TABLES As Integer = 128
-    ''' <summary>
-    ''' This is appended to the text of every node built by BuildS3Tree.
-    ''' </summary>
-    Const EXTRA_SPACE As String = "     "
     '***************CONSOLE FORM CONSTANTS ENDS HERE************************************
 
     '***************CONSOLE FORM VARIABLES BEGINS HERE**********************************
-    Private LastNodeWasTableNode As Boolean                                       'specifies whether last Clicked Node was a TableNode or not
 
     '-------------------Serial Synch Thread Handles--------------------
-    Private oThreadXMLProcessor As System.Threading.Thread                       'Thread wil process XML socket request on 127.0.0.1:2000 (speicified as Message Host) in separate thread
-    Public MessHandler As clsMessHandler
 
     'In order to use AddText method of messagebox outside the form, set the reference.
     ' Using this object, we access the properties and methods of audit class.
-    Private Start_Due() As Boolean                                                'scheduler cycle if it reaches SyncStart event
-    ''' <summary>
-    ''' Start_Due and End_Due are swapped together by the schedule tick. Each table waits either for
-    ''' its start or for its end.
-    ''' </summary>
-    Private End_Due() As Boolean                                                  'scheduler cycleif it reached SyncEnd event
-    ''' <summary>
-    ''' A value of 0 means no repeat counting. Any other value counts ticks since the last sync in
-    ''' the window, starting at 1.
-    ''' </summary>
-    Private Sync_Is_Past() As Integer                                             'scheduler cycle if it is past repeatIn Minuts event
 
     'The synchronizer Instance Handler, required to set our instance number for this instance
-    Private oSrvSynInstanceHandler As Object
 
     'This flag indicates of the console form is loaded and accessible
-    Public frmConsoleLoaded As Boolean
     '***************TREE EVENTS VARIABLES ENDS HERE**********************************
 
     'All the scheduler events for Synch are addressed in this Synch routine only ,scheduler is attachted to control of Timer with 60 second intervals...
@@ -54,15 +31,7 @@ Partial Public Class frmConsole
     '**********************************************Decalration Section ends**************************************************
 
     'Flag Set to Avoid Entering Form Event to Close again when formSaver Fails
-    Public BypassQueryUnload As Boolean
-    ''' <summary>
-    ''' This is the field shown to the user by the error handlers. The handlers build a local of the
-    ''' same name, which hides it, and write only the local to the log.
-    ''' </summary>
-    Private FatalError As String
-    Public TreeLevel As Integer
 
-    Public ApplyToAll_LN As Boolean
 
     '**********************************Console Controls***********************************
 

@@ -9,13 +9,9 @@ Imports SynchronizerDataCopyLN.SynchronizerDataCopy
 Imports OpenWorld.Adapter.Boi
 
 Partial Public Class frmConsole
-	Inherits System.Windows.Forms.Form
 
-    Private Const FRAME_TO_BOTTOM_GAP As Int32 = 100
-    Private Const SYNCHRONIZE_ALL_ESR_TABLES As Int32 = 128
 
 	'******************************************************************************
-    Public txtRefCount As Int32
     '*******************************************************************************
     '* Procedure:
     '*

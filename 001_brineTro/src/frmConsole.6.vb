@@ -4,7 +4,6 @@ Imports System.Data.Odbc
 Imports System.Threading
 
 Partial Public Class frmConsole
-    Inherits System.Windows.Forms.Form
 #Region "Obsolete functions section"
 #Region "Functions removed to move to new GUI"
 

@@ -2,12 +2,10 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 
-Imports brineTro.Classservice
 Imports System.Data.Odbc
 Imports SynchronizerDataCopyLN.Components.Common
 
 Partial Public Class frmConsole
-	Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Decides whether the table's schedule includes today. ReccurType 1 means every day; any other
     ''' value is read by its absolute value as a day bit mask. A result of False is the default when

@@ -7,14 +7,9 @@ Imports Microsoft.VisualBasic
 
 
 Partial Public Class frmConsole
-    Inherits System.Windows.Forms.Form
 
 	'***logo****
-	Private Const BORDER_WIDTH As Integer = 15
-	Private Const BORDER_HEIGHT As Integer = 40
-	Private Const FRAME_TO_BOTTOM_GAP As Integer = 100
 	
-	Private SelectedNode As TreeNode
 
     Public Function GetTableIDByTableName(ByVal iTableName As String, ByRef iProductID As String) As Integer
 
@@ -450,7 +445,7 @@ ErrHnd:
 	End Sub
 	
     Private Sub ShowAlertsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAlertsToolStripMenuItem.Click
-        frmAlert.Show()
+        oAlert.Show()
     End Sub
 	
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
@@ -519,7 +514,6 @@ ErrHnd:
         Exit Sub
     End Sub
 	
-    Public Delegate Sub ShowSyncObjStatusCallback(ByVal sERPTableID As String)
 	
     Private Sub ShowSyncObjStatusThread()
         System.Threading.Thread.BeginThreadAffinity()

@@ -3,9 +3,7 @@ Option Strict Off
 Option Explicit On
 
 Partial Public Class frmConsole
-    Inherits System.Windows.Forms.Form
 
-    Public Delegate Sub ShowRecordCountCallback(ByVal tableName As Object)
     Public Delegate Sub ShowSyncObjStatusCallback(ByVal tableid As Object)
 
     ''' <summary>
@@ -201,6 +199,32 @@ ErrHandler: MsgBox("Unable to show the log file." & Err.Description)
             WriteErrorToLogfile("Error in AppendToRTF: " & ex.Message, 5, False)
         End Try
     End Function
+    ''' <summary>
+    ''' Starts the message pane with an empty RTF document whose colour table entries 1 to 5 are
+    ''' the colours of MESSAGE_TYPE + 1: black, gray, green, red and blue.
+    ''' </summary>
+    Public Sub InitalizeRTFControl()
+        txtMessageBoxRTF.Rtf = "{\rtf1\ansi\deff0{\fonttbl{\f0 Tahoma;}}{\colortbl ;\red0\green0\blue0;\red128\green128\blue128;\red0\green128\blue0;\red255\green0\blue0;\red0\green0\blue255;}\f0\fs18 }"
+    End Sub
+    Public Sub SetI18NLabel_frmConsole()
+        lblSchedule.Text = GetI18NString(lblSchedule.Tag)
+        lblAutoSync.Text = GetI18NString(lblAutoSync.Tag)
+        lblLUTM.Text = GetI18NString(lblLUTM.Tag)
+        lblTable.Text = GetI18NString(lblTable.Tag)
+        cmdSave.Text = GetI18NString(cmdSave.Tag)
+        cmdOnlyChanged.Text = GetI18NString(cmdOnlyChanged.Tag)
+        cmdFullTable.Text = GetI18NString(cmdFullTable.Tag)
+        Label1.Text = GetI18NString(Label1.Tag)
+        Label2.Text = GetI18NString(Label2.Tag)
+    End Sub
+    ''' <summary>
+    ''' Starts the XML file watcher of the data-copy library, which runs on a background thread of
+    ''' its own. It reads the login settings of BuildSSSFileCollection and reports each table's
+    ''' sync events to UpdateSyncStatusLN.
+    ''' </summary>
+    Private Sub CreateDataCopyInstance()
+        oXMLProcessor = New SynchronizerDataCopyLN.XMLFileWatcher(BuildSSSFileCollection(), AddressOf UpdateSyncStatusLN)
+    End Sub
     Private Sub txtMessageBoxRTF_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMessageBoxRTF.TextChanged
         Try
             ' Moving the caret to the end and scrolling keeps the newest message in view.
@@ -347,23 +371,23 @@ ErrHandler: MsgBox("Unable to show the log file." & Err.Description)
         ' An ID of 0 means no full sync is being timed.
         If Not iCurrentFullSyncTableID <> 0 Then Exit Sub
         ' A SyncTimeout of 0 turns the timeout off for that table.
-        If (TableList.Item(iCurrentFullSyncTableID).SyncTimeout = 0) Then Exit Sub
+        If (TableList(iCurrentFullSyncTableID).SyncTimeout = 0) Then Exit Sub
 
-        TickCounter = TableList.Item(iCurrentFullSyncTableID).TimeOutTickCounter
-        If (TableList.Item(iCurrentFullSyncTableID).IsSyncAlive = True) Then
+        TickCounter = TableList(iCurrentFullSyncTableID).TimeOutTickCounter
+        If (TableList(iCurrentFullSyncTableID).IsSyncAlive = True) Then
             ' The timeout is counted in timer ticks. With SyncTimeout = 3 the counter goes 0, 1,
             ' 2, 3, 4 and the sync fails on the fifth tick. Ticks are counted only while
             ' IsSyncAlive is True.
-            If (TickCounter > TableList.Item(iCurrentFullSyncTableID).SyncTimeout) Then
-                WriteToMessageBox(TimeOfDay, "Sync Time Out occured for BDE: " + TableList.Item(iCurrentFullSyncTableID).ERPTableID + ".", MESSAGE_TYPE.FALUIRE_OR_ERROR)
-                TableList.Item(iCurrentFullSyncTableID).IsSyncAlive = False
-                TableList.Item(iCurrentFullSyncTableID).TimeOutTickCounter = 0
+            If (TickCounter > TableList(iCurrentFullSyncTableID).SyncTimeout) Then
+                WriteToMessageBox(TimeOfDay, "Sync Time Out occured for BDE: " + TableList(iCurrentFullSyncTableID).ERPTableID + ".", MESSAGE_TYPE.FALUIRE_OR_ERROR)
+                TableList(iCurrentFullSyncTableID).IsSyncAlive = False
+                TableList(iCurrentFullSyncTableID).TimeOutTickCounter = 0
                 TickCounter = 0
                 UpdateSyncStatus(iCurrentFullSyncTableID, SyncStatus.SYNCSTATUS_FAILED)
                 iCurrentFullSyncTableID = 0
                 Exit Sub
             Else
-                TableList.Item(iCurrentFullSyncTableID).TimeOutTickCounter = TableList.Item(iCurrentFullSyncTableID).TimeOutTickCounter + 1
+                TableList(iCurrentFullSyncTableID).TimeOutTickCounter = TableList(iCurrentFullSyncTableID).TimeOutTickCounter + 1
             End If
         End If
     End Sub

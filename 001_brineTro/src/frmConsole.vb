@@ -275,6 +275,9 @@ Partial Public Class frmConsole
     Private Const Closed_Renamed As Integer = 32
     Private Const Cancelled As Integer = 64
 
+    ''' <summary>
+    ''' This is appended to the text of every node built by BuildS3Tree.
+    ''' </summary>
     Private Const EXTRA_SPACE As String = "     "
 
     Private Hold_Table As modCommon.BSS_Record
@@ -312,7 +315,15 @@ Partial Public Class frmConsole
     ''' one index is valid in all three; change the three bounds together.
     ''' </summary>
     Private Start_Due(328) As Boolean '** Array to hold the status indicating if a schedule is due
+    ''' <summary>
+    ''' Start_Due and End_Due are swapped together by the schedule tick. Each table waits either for
+    ''' its start or for its end.
+    ''' </summary>
     Private End_Due(328) As Boolean '** Array to hold the status indicating if an expired schedule is still being executed
+    ''' <summary>
+    ''' A value of 0 means no repeat counting. Any other value counts ticks since the last sync in
+    ''' the window, starting at 1.
+    ''' </summary>
     Private Sync_Is_Past(328) As Integer '** Array to hold the counter for how many times a synchronization is delayed or not executed
 
     Dim EffWidth As Integer
@@ -341,6 +352,10 @@ Partial Public Class frmConsole
     Private oXMLProcessor As SynchronizerDataCopyLN.XMLFileWatcher
 
     ' Holds Fatal error in case of datamigration.
+    ''' <summary>
+    ''' This is the field shown to the user by the error handlers. The handlers build a local of the
+    ''' same name, which hides it, and write only the local to the log.
+    ''' </summary>
     Private FatalError As String
 
     ' Determines the level (in connected tables) we are currently into.

@@ -384,6 +384,25 @@ CleanExit:
 		txtusername.SelectionLength = Len(txtusername.Text)
 	End Sub
 
+    Private Sub SetI18NLabel_frmEditConf()
+        Me.Text = GetI18NString(Me.Tag)
+        lblAppln.Text = GetI18NString(lblAppln.Tag)
+        lblPlatform.Text = GetI18NString(lblPlatform.Tag)
+        lblDSN.Text = GetI18NString(lblDSN.Tag)
+        lblDatabase.Text = GetI18NString(lblDatabase.Tag)
+        lblUsername.Text = GetI18NString(lblUsername.Tag)
+        lblPassword.Text = GetI18NString(lblPassword.Tag)
+        ChkSavePass.Text = GetI18NString(ChkSavePass.Tag)
+        ChkAutoLogin.Text = GetI18NString(ChkAutoLogin.Tag)
+        lblwebdirectory.Text = GetI18NString(lblwebdirectory.Tag)
+        lblLog.Text = GetI18NString(lblLog.Tag)
+        lblAppSetting.Text = GetI18NString(lblAppSetting.Tag)
+        lblOWSettings.Text = GetI18NString(lblOWSettings.Tag)
+        Label1.Text = GetI18NString(Label1.Tag)
+        cmdOK.Text = GetI18NString(cmdOK.Tag)
+        cmdCancel.Text = GetI18NString(cmdCancel.Tag)
+    End Sub
+
     Private Sub SetToolTipTexts()
         ToolTip1.SetToolTip(txtdsn, GetI18NString("SLBL0305"))
         ToolTip1.SetToolTip(ComboPlatform, GetI18NString("SLBL0306"))

@@ -29,4 +29,23 @@ Module ModAPI
         ' missing "Solution" value gives Nothing.
         GetPatchLevelFromRegistry = gvarLocalSrvSynKey.GetValue("Solution")
     End Function
+
+    ' A value under the program's HKLM key; "" when the key or the value is missing.
+    Public Function GetValueFromRegistry(ByVal sValueName As String) As String
+        Dim oKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\SolraLio\CyraFen LN Service Synchronizer", False)
+        If oKey Is Nothing Then Return ""
+        GetValueFromRegistry = CStr(oKey.GetValue(sValueName, ""))
+        oKey.Close()
+    End Function
+
+    ' Writes the default calendar sync delay (0) where GetValueFromRegistry("delay") finds it.
+    Public Sub InitalizeCalendarSyncInfo()
+        Try
+            Dim oKey As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\SolraLio\CyraFen LN Service Synchronizer")
+            oKey.SetValue("delay", "0")
+            oKey.Close()
+        Catch ex As Exception
+            WriteErrorToLogfile("Error at InitalizeCalendarSyncInfo " & ex.Message, 5, False)
+        End Try
+    End Sub
 End Module

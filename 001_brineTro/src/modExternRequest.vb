@@ -1,7 +1,7 @@
 Option Compare Text
 Option Explicit On
 
-Imports SynchronizerDataCopyLN.clsMessHandler
+Imports brineTro.clsMessHandler
 Module modExternRequest
     'BSS_RR_Collection contains RR_ID and array of tables status
     Dim l_StatusArray As StatusByTable()
