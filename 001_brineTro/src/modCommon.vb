@@ -207,7 +207,7 @@ Module modCommon
         ' the colours on Mono, whose RTF writer renumbers the colour table.)
         With oConsole.txtMessageBoxRTF
             .SelectionStart = .TextLength
-            .SelectedRtf = "{\rtf1\ansi\deff0{\fonttbl{\f0 Tahoma;}}{\colortbl ;\red0\green0\blue0;\red128\green128\blue128;\red0\green128\blue0;\red255\green0\blue0;\red0\green0\blue255;}\f0\fs18\cf" & (eType + 1) & " " & Format(dTime, "HH:mm:ss") & " " & RtfText(sMsg) & "\par}"
+            .SelectedRtf = "{\rtf1\ansi\deff0{\fonttbl{\f0 Tahoma;}}{\colortbl ;\red0\green0\blue0;\red128\green128\blue128;\red0\green128\blue0;\red255\green0\blue0;\red0\green0\blue255;}\f0\fs18\cf" & (eType + 1) & IIf(.TextLength > 0, "\par ", " ") & Format(dTime, "HH:mm:ss") & " " & RtfText(sMsg) & "}"
         End With
     End Sub
 

@@ -264,7 +264,7 @@ Public Class XMLToDBUpdate
             End If
 
             If oNode.Attributes.Count > 0 Then
-                sActionType = oNode.Attributes.Item("actionType").InnerText
+                sActionType = oNode.Attributes.ItemOf("actionType").InnerText
             End If
             For Each oChildNode In oNode.ChildNodes
                 sStep = " Parsing " & oChildNode.Name
