@@ -14,4 +14,32 @@ Public Class StartTests
         Assert.True(C.OnUi(Function() oConsole.frmConsoleLoaded AndAlso oConsole.Visible))
         Assert.Equal("tssoc200", C.OnUi(Function() TableList(212).TableName))
     End Sub
+
+    'worker threads (the Java server's exit, remote callers) write to the console's message box through the UI thread
+    <Fact>
+    Public Sub MessageFromAnotherThreadReachesTheMessageBox()
+        Dim oWorker As New Thread(Sub() WriteToMessageBox(#10:11:12 AM#, "from a worker {1}\", MESSAGE_TYPE.FALUIRE_OR_ERROR))
+        oWorker.Start()
+        oWorker.Join()
+        Assert.Contains("10:11:12 from a worker {1}\", C.OnUi(Function() ReadMessageBox()))
+    End Sub
+
+    'traces go to the log only with /T, errors always
+    <Fact>
+    Public Sub TracesNeedTheLogFlag()
+        Dim sSaved As Integer = LogFlag
+        Try
+            LogFlag = 0
+            LogMessage("trace without flag")
+            WriteErrorToLogfile("error without flag")
+            LogFlag = 1
+            LogMessage("trace with flag")
+        Finally
+            LogFlag = sSaved
+        End Try
+        Dim sLog As String = File.ReadAllText(C.AppDir & "/log/S3AppLog.log")
+        Assert.DoesNotContain("trace without flag", sLog)
+        Assert.Contains("error without flag", sLog)
+        Assert.Contains("trace with flag", sLog)
+    End Sub
 End Class
