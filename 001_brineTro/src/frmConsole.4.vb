@@ -686,7 +686,8 @@ L1:
         mSerial.Checked = False
         mLogin.Checked = False
         If ReadSetting_TimerStatus() Then mSync_Click(mSync, New System.EventArgs())
-        If ReadSetting_TableQueueTimerStatus() Then mSerial_Click(mSerial, New System.EventArgs())
+        ' On LN the queue is always on (frmConsole_Initalize disables the menu item).
+        If ReadSetting_TableQueueTimerStatus() Or g_Backend = 6 Then mSerial_Click(mSerial, New System.EventArgs())
         If ReadSetting_SavePass() Then
             If ReadSetting_AutoLogin() Then mLogin_Click(mLogin, New System.EventArgs())
         Else

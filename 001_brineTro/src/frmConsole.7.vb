@@ -7,9 +7,9 @@ Imports SynchronizerDataCopyLN.Components.Common
 
 Partial Public Class frmConsole
     ''' <summary>
-    ''' Decides whether the table's schedule includes today. ReccurType 1 means every day; any other
-    ''' value is read by its absolute value as a day bit mask. A result of False is the default when
-    ''' nothing matches.
+    ''' Decides whether the table's schedule includes today. ReccurType 1 means every day, 5 Monday
+    ''' to Friday; any other value is read by its absolute value as a day bit mask. A result of
+    ''' False is the default when nothing matches.
     ''' </summary>
     Private Function ApplicableForTheDay(ByVal tIndex As Integer) As Boolean
         Dim DayNumOfWeek As Short
@@ -25,6 +25,7 @@ Partial Public Class frmConsole
             DayNumOfWeek = Weekday(Today(), FirstDayOfWeek.Sunday)
             If .SchedInfo.ReccurType = 5 Then
                 If DayNumOfWeek >= 2 And DayNumOfWeek <= 6 Then ApplicableForTheDay = True
+                Exit Function
             End If
 
             ' The sign is dropped, so -10 and 10 select the same days.
@@ -286,11 +287,11 @@ ErrorHandler:
             Exit Sub
         End If
 
-        ' Backend 6 also compares batch size, client and publisher components and the exclude
-        ' flag, and skips the filter checks below.
+        ' Backend 6 also compares batch size, timeouts, client and publisher components and the
+        ' exclude flag, and skips the filter checks below.
         If g_Backend = 6 Then
             If LastNodeWasTableNode = True Then
-                If CheckAutoSync.Checked <> holdCheckAutoSync Or StrComp(holdComboScheduleText, ComboSchedule.Text) <> 0 Or StrComp(holdClientBuscomponent, txt_ClientBC.Text) <> 0 Or StrComp(holdpublisher, txt_pubBC.Text) <> 0 Or StrComp(holdBatchsize, txtBatchSize.Text) <> 0 Or holdSyncFlag <> chkSyncFlag.Checked Then
+                If CheckAutoSync.Checked <> holdCheckAutoSync Or StrComp(holdComboScheduleText, ComboSchedule.Text) <> 0 Or StrComp(holdClientBuscomponent, txt_ClientBC.Text) <> 0 Or StrComp(holdpublisher, txt_pubBC.Text) <> 0 Or StrComp(holdBatchsize, txtBatchSize.Text) <> 0 Or StrComp(holdDestTimeout, txtDestinationTimeout.Text) <> 0 Or StrComp(holdSyncTimeout, txtSyncTimeout.Text) <> 0 Or holdSyncFlag <> chkSyncFlag.Checked Then
                     DataIsChanged = True
                 End If
                 ' The flag is reset so that control differences are judged only on the first call
@@ -690,7 +691,7 @@ ErrorHandler:
         If aRdr Is Nothing Then
             IsTableValid = False
         Else
-            If aRdr.Read() = False Then
+            If aRdr.Read() = False OrElse aRdr.Item(0) = 0 Then
                 IsTableValid = False
             Else
                 IsTableValid = True

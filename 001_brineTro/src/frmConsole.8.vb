@@ -428,6 +428,7 @@ L0:
         objNodeToSelect.Parent.Parent.Expand()
         objNodeToSelect.Parent.Expand()
         TreeTables.SelectedNode = objNodeToSelect
+        LastNodeWasTableNode = True
         OnClickShowNode(objNodeToSelect)
         ResizeSplitContainer()
         Exit Sub

@@ -46,6 +46,7 @@ Err_Trap:
         sSQL = "SELECT * FROM tsparameters"
         datareader = getOdbcDataReaderObject(sSQL)
         If Not datareader.HasRows Then Exit Function
+        datareader.Read()
         iPastDays = Integer.Parse(datareader("BSSCalFrom"))
         iDaysAhead = Integer.Parse(datareader("BSSCalTo"))
         datareader.Close()
@@ -93,7 +94,7 @@ Err_Trap:
                 sType = "JavaServer Log"
                 sLogFileName = "JavaServerLog.log"
                 ' The Java server log is kept in a folder named after sJSStartedOnDate.
-                sFolder = PC.logdirectory & "\JavaServer\" & sJSStartedOnDate
+                sFolder = My.Application.Info.DirectoryPath & "\log\JavaServer\" & sJSStartedOnDate
                 sFolder = sFolder & "\" & sLogFileName
         End Select
 
@@ -383,6 +384,7 @@ ErrHandler: MsgBox("Unable to show the log file." & Err.Description)
                 TableList(iCurrentFullSyncTableID).IsSyncAlive = False
                 TableList(iCurrentFullSyncTableID).TimeOutTickCounter = 0
                 TickCounter = 0
+                ToggleInUseFlag(iCurrentFullSyncTableID, False)
                 UpdateSyncStatus(iCurrentFullSyncTableID, SyncStatus.SYNCSTATUS_FAILED)
                 iCurrentFullSyncTableID = 0
                 Exit Sub

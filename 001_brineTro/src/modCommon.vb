@@ -278,6 +278,14 @@ Module modCommon
             Exit Sub
         End If
         TableSyncStatus(iTableID) = iStatus
+        ' The remote requests (BSS_RR_Collection) that wait for this table end with it.
+        If iStatus = SyncStatus.ssCompleted Or iStatus = SyncStatus.ssFailed Then
+            For Each aRequest As clsMessHandler.StatusByTable() In BSS_RR_Collection
+                For i As Integer = 1 To UBound(aRequest)
+                    If aRequest(i).TableID = iTableID And aRequest(i).Status <= clsMessHandler.TABLE_STATUS.Started Then aRequest(i).Status = IIf(iStatus = SyncStatus.ssCompleted, clsMessHandler.TABLE_STATUS.Completed, clsMessHandler.TABLE_STATUS.Failed)
+                Next
+            Next
+        End If
         If (iStatus = SyncStatus.ssCompleted Or iStatus = SyncStatus.ssFailed) And iTableID = iCurrentFullSyncTableID Then
             TableList(iTableID).IsSyncAlive = False
             iCurrentFullSyncTableID = 0

@@ -91,7 +91,7 @@ Failed:
         StrParam = " /F " & strFile & " /C " & sApp
         ' Starts another instance of this executable, with /F for the file and /C for the section
         ' name. Returns 1 once started, or 0 after showing the error.
-        j = Shell(My.Application.Info.DirectoryPath & "\brineTro.exe " & StrParam, AppWinStyle.NormalFocus)
+        j = Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "brineTro.exe") & " " & StrParam, AppWinStyle.NormalFocus)
         executeConsole = 1
         Exit Function
 Failed:

@@ -763,10 +763,10 @@ ErrHandler:
 	Public Sub AppendPathToFileName(ByRef strFileName As String)
 		Dim nPos As Integer
 		
-		' ":\" anywhere in the name counts as a full path, which is then left as is without an
-		' added extension.
+		' ":\" anywhere in the name, or a rooted path, counts as a full path, which is then left as
+		' is without an added extension.
 		nPos = InStr(1, strFileName, ":\")
-		If nPos > 0 Then
+		If nPos > 0 Or IO.Path.IsPathRooted(strFileName) Then
 			'There is a drive provided so do not add the path to the file name
 		Else
 			strFileName = BuildS3FileName(strFileName)

@@ -28,22 +28,24 @@ Module modStart
         cmdLn = Command()
 
         arrCmdLn = Split(cmdLn, "/", , vbTextCompare)
+        ' Where "/" separates folders, only a "/" that starts a word and a switch begins one.
+        If IO.Path.DirectorySeparatorChar = "/"c Then arrCmdLn = Text.RegularExpressions.Regex.Split(cmdLn, "(?:^|\s)/(?=[Tt]\s*\d|[FfCc](?:\s|$))")
 
         If UBound(arrCmdLn) > 0 Then
             For i = 1 To UBound(arrCmdLn)
                 Select Case UCase(Left(Trim(arrCmdLn(i)), 1))
                     Case "T"
                         lenS = Len(Trim(arrCmdLn(i)))
-                        LogFlag = Val(Right(arrCmdLn(i), lenS - 1))
+                        LogFlag = Val(Right(Trim(arrCmdLn(i)), lenS - 1))
 
                     Case "F"
                         lenS = Len(Trim(arrCmdLn(i)))
-                        LoginFileName = Trim(Right(arrCmdLn(i), lenS - 1))
+                        LoginFileName = Trim(Right(Trim(arrCmdLn(i)), lenS - 1))
                         LoginFile = LoginFileName
 
                     Case "C"
                         lenS = Len(Trim(arrCmdLn(i)))
-                        sCurrentApplnConf = Trim(Right(arrCmdLn(i), lenS - 1))
+                        sCurrentApplnConf = Trim(Right(Trim(arrCmdLn(i)), lenS - 1))
 
 
                 End Select
@@ -96,7 +98,7 @@ Module modStart
                     Else
                         If LoadConfiguration(RetString) Then
                             If PC.autologin = "1" Then
-                                Shell(My.Application.Info.DirectoryPath & "\brineTro.exe /F " & FileIO.FileSystem.GetName(RetString), AppWinStyle.NormalFocus)
+                                Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "brineTro.exe") & " /F " & FileIO.FileSystem.GetName(RetString), AppWinStyle.NormalFocus)
                                 bAutoLog = True
                             End If
                         End If
@@ -541,8 +543,8 @@ Error_Renamed:
                 Exit Sub
             End If
 
-            If (Not System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\Log\JavaServer\")) Then
-                System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\Log\JavaServer\")
+            If (Not System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\log\JavaServer\")) Then
+                System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\log\JavaServer\")
             End If
 
             'Create and execute process
@@ -630,7 +632,7 @@ Error_Renamed:
 
         Dim data As String
 
-        If InStr(LoginFile, ":\", CompareMethod.Text) = 0 Then
+        If InStr(LoginFile, ":\", CompareMethod.Text) = 0 And Not IO.Path.IsPathRooted(LoginFile) Then
             Exit Function
         Else
             data = File.ReadAllText(LoginFile)
@@ -670,7 +672,7 @@ Error_Renamed:
         Dim FileName As String = ""
         If (g_bDidJavaServerExitInternally = False) Then
             Try
-                LogPath = My.Application.Info.DirectoryPath & "\Log\JavaServer\" & sJSStartedOnDate
+                LogPath = My.Application.Info.DirectoryPath & "\log\JavaServer\" & sJSStartedOnDate
                 error_string = g_oJavaServerProcess.StandardError.ReadToEnd
                 If (Not System.IO.Directory.Exists(LogPath)) Then
                     System.IO.Directory.CreateDirectory(LogPath)

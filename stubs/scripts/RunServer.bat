@@ -3,9 +3,9 @@
 # (modStart.ExecuteJavaServer; modMergeAndSplit with one argument per section). Each argument is
 # "<product>;<dsn>;<user>;<password>;<ldbp>". It prints its start lines and
 # "Press Enter key to stop Java Server......", and stops when it reads a line and then "y"
-# (frmConsole StopJavaServer). It logs to Log/JavaServer/<yyyyMd>/JavaServerLog.log in its
+# (frmConsole StopJavaServer). It logs to log/JavaServer/<yyyyMd>/JavaServerLog.log in its
 # working directory, the file the console writes the server's errors to.
-log_dir="Log/JavaServer/$(date +%Y%-m%-d)"
+log_dir="log/JavaServer/$(date +%Y%-m%-d)"
 mkdir -p "$log_dir"
 say() {
     echo "$1"
