@@ -24,17 +24,6 @@ Public Class PublishTests
                End Sub)
     End Sub
 
-    Private Sub Exec(ByVal sSql As String, ByVal ParamArray aValues() As Object)
-        C.OnUi(Sub()
-                   Using oCommand As New OdbcCommand(sSql, g_oBssConn)
-                       For Each oValue As Object In aValues
-                           oCommand.Parameters.AddWithValue("?", oValue)
-                       Next
-                       oCommand.ExecuteNonQuery()
-                   End Using
-               End Sub)
-    End Sub
-
     Private Function WaitFor(ByVal oCondition As Func(Of Boolean), ByVal iSeconds As Integer) As Boolean
         Dim dEnd As Date = Now.AddSeconds(iSeconds)
         While Not oCondition()
@@ -110,11 +99,11 @@ Public Class PublishTests
     <Fact>
     Public Sub PublishChangesOfTwoTablesInTurn()
         Assert.True(WaitFor(AddressOf Idle, 60))
-        Exec("UPDATE tstables SET pcflag = ? WHERE tableid IN (?, ?)", 0, 212, 213)
-        Exec("DELETE FROM tssoc200 WHERE orno = ?", "SO0000002")
-        Exec("DELETE FROM tssoc210 WHERE orno = ?", "SO0000002")
-        Exec("INSERT INTO tssoc200 (orno, dsca) VALUES (?, ?)", "SO0000002", "Pump failure")
-        Exec("INSERT INTO tssoc210 (orno, acln, dsca) VALUES (?, ?, ?)", "SO0000002", 10, "Replace pump seal")
+        Exec(C, "UPDATE tstables SET pcflag = ? WHERE tableid IN (?, ?)", 0, 212, 213)
+        Exec(C, "DELETE FROM tssoc200 WHERE orno = ?", "SO0000002")
+        Exec(C, "DELETE FROM tssoc210 WHERE orno = ?", "SO0000002")
+        Exec(C, "INSERT INTO tssoc200 (orno, dsca) VALUES (?, ?)", "SO0000002", "Pump failure")
+        Exec(C, "INSERT INTO tssoc210 (orno, acln, dsca) VALUES (?, ?, ?)", "SO0000002", 10, "Replace pump seal")
         Dim iMessages As Integer = C.OnUi(Function() ReadMessageBox().Length)
         ClickNode(212)
         C.OnUi(Sub() oConsole.cmdOnlyChanged.PerformClick())
