@@ -311,13 +311,8 @@ Module modCommon
             oCmd.Parameters.AddWithValue("tableid", iTableID)
             oCmd.ExecuteNonQuery()
         End If
-        If iTableID = g_lCurrRecord Then
-            If TableList(iTableID).pcFlag Then
-                oConsole.cmdOnlyChanged.Text = "Un-Publish changes from ERP"
-            Else
-                oConsole.cmdOnlyChanged.Text = "Publish changes from ERP"
-            End If
-        End If
+        ' The details of the selected table show the caption that fits pcFlag.
+        If iTableID = g_lCurrRecord Then oConsole.show_Framedetails_info()
         UpdateSyncStatus(iTableID, iStatus)
     End Sub
 

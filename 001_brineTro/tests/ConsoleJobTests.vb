@@ -226,24 +226,20 @@ Public Class ConsoleJobTests
     <Fact>
     Public Sub SettingsCheckMarksAreSavedToTheConfiguration()
         Dim sFile As String = C.AppDir & "/lib/bss.sss"
+        Dim oToggleAndSave As Action = Sub()
+                                           oConsole.mSync.PerformClick()
+                                           oConsole.mLogin.PerformClick()
+                                           UpdatePC(2)
+                                           SaveConfiguration(LoginFileName)
+                                       End Sub
         Try
-            C.OnUi(Sub()
-                oConsole.mSync.PerformClick()
-                oConsole.mLogin.PerformClick()
-                UpdatePC(2)
-                SaveConfiguration(LoginFileName)
-            End Sub)
+            C.OnUi(oToggleAndSave)
             Dim aLines As String() = File.ReadAllLines(sFile)
             Assert.Contains("timer=1", aLines)
             Assert.Contains("autologin=0", aLines)
             Assert.EndsWith(GetI18NString("SLBL0446"), C.OnUi(Function() oConsole.StatusBarBss.Items(5).Text))
         Finally
-            C.OnUi(Sub()
-                oConsole.mSync.PerformClick()
-                oConsole.mLogin.PerformClick()
-                UpdatePC(2)
-                SaveConfiguration(LoginFileName)
-            End Sub)
+            C.OnUi(oToggleAndSave)
         End Try
         Assert.Contains("autologin=1", File.ReadAllLines(sFile))
     End Sub
