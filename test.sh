@@ -10,13 +10,7 @@ for out in 001_brineTro/src/bin/Debug/net48 001_brineTro/tests/bin/Debug/net48; 
 done
 dotnet test 003_part/tests/part.Tests.csproj --no-build -nologo
 dotnet test 002_SynchronizerDataCopyLN/tests/SynchronizerDataCopyLN.Tests.vbproj --no-build -nologo
-# A console start here fails now and then with the ODBC driver's HY001 on its first connection (cause
-# not found; see the README): a run that fails or hangs is tried once more from a fresh seed.
-for try in 1 2; do
-  bash .ci/db.sh
-  rm -rf 001_brineTro/tests/bin/Debug/net48/log 001_brineTro/tests/bin/Debug/net48/JavaServer
-  timeout -k 20 900 xvfb-run -a -s "-screen 0 1280x900x24" \
-    dotnet test 001_brineTro/tests/brineTro.Tests.vbproj --no-build -nologo && break
-  [ "$try" = 2 ] && exit 1
-  pkill -f testhost.net48.exe || true
-done
+bash .ci/db.sh
+rm -rf 001_brineTro/tests/bin/Debug/net48/log 001_brineTro/tests/bin/Debug/net48/JavaServer
+timeout -k 20 900 xvfb-run -a -s "-screen 0 1280x900x24" \
+  dotnet test 001_brineTro/tests/brineTro.Tests.vbproj --no-build -nologo

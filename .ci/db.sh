@@ -50,12 +50,18 @@ for f in "$REPO"/001_brineTro/src/sql/*.sql; do
     $SQL bss < "$f"
 done
 
+# The DSN's driver: MariaDB's, behind the shim of stubs/odbc (the catalog length, see its top).
+MADIR=/usr/lib/$(gcc -print-multiarch)/odbc
+SHIM=/usr/local/lib/libmaodbcshim.so
+gcc -shared -fPIC -O2 -o "$SHIM" "$REPO/stubs/odbc/maodbcshim.c" -Wl,--no-as-needed "$MADIR/libmaodbc.so" \
+    -Wl,-rpath,"$MADIR" -ldl
+
 # DSN BSS: replace an earlier [BSS] section, keep any other DSN.
 touch /etc/odbc.ini
 awk '/^\[/{skip = ($0 == "[BSS]")} !skip' /etc/odbc.ini > /etc/odbc.ini.tmp
-cat >> /etc/odbc.ini.tmp <<'INIEOF'
+cat >> /etc/odbc.ini.tmp <<INIEOF
 [BSS]
-Driver=MariaDB Unicode
+Driver=$SHIM
 SERVER=127.0.0.1
 PORT=3306
 DATABASE=bss

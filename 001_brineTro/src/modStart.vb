@@ -96,6 +96,7 @@ Module modStart
                         ExecuteMergeAndSplit()
                         bAutoLog = True
                     Else
+                        InitializePC()
                         If LoadConfiguration(RetString) Then
                             If PC.autologin = "1" Then
                                 Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "brineTro.exe") & " /F " & FileIO.FileSystem.GetName(RetString), AppWinStyle.NormalFocus)

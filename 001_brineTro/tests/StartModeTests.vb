@@ -77,17 +77,22 @@ Public Class StartModeTests
         Return If(aLogs.Length = 0, "", File.ReadAllText(aLogs(0)))
     End Function
 
-    'no arguments: every lib\*.sss with autologin=1 is started as a console of its own; the launcher ends
+    'no arguments: every lib\*.sss with autologin=1 is started as a console of its own; the launcher ends.
+    'A file without an autologin line is not started, also when read after one with autologin=1.
     <Fact>
     Public Sub LauncherStartsAConsolePerAutoLoginFile()
-        Dim sDir As String = NewAppDir("a.sss", Config("1"), "b.sss", Config("0"))
+        Dim sDir As String = NewAppDir("a.sss", "", "b.sss", "")
+        Dim aFiles() As String = Directory.GetFiles(sDir & "/lib")     ' in the order the launcher reads them
+        File.WriteAllText(aFiles(0), Config("1"))
+        File.WriteAllText(aFiles(1), Config("1").Replace("autologin=1" & vbLf, ""))
+        Dim sFirst As String = "brineTro.exe /F " & Path.GetFileName(aFiles(0))
         Dim sSeen As String = ""
         RunUntil(sDir, "", Function(oLauncher)
                                sSeen &= String.Join("|", Processes(sDir).Values)
-                               Return oLauncher.HasExited And sSeen.Contains("brineTro.exe /F a.sss")
+                               Return oLauncher.HasExited And sSeen.Contains(sFirst)
                            End Function)
-        Assert.Contains("brineTro.exe /F a.sss", sSeen)
-        Assert.DoesNotContain("/F b.sss", sSeen)
+        Assert.Contains(sFirst, sSeen)
+        Assert.DoesNotContain("/F " & Path.GetFileName(aFiles(1)), sSeen)
         Directory.Delete(sDir, True)
     End Sub
 
