@@ -541,27 +541,28 @@ ErrHnd:
         Dim sKey As String
         Dim iMethod As Integer
         Dim iTableID As Integer
+        Dim lRequestID As Integer
     End Structure
 
     ' Filled by console, schedule and remote callers; the serial timer takes one request a tick.
     Private oTableRequestQueue As New System.Collections.Generic.Queue(Of TableRequest)
+    ' The remote request of the request last taken from the queue (0: none).
+    Private lCurrentRequestID As Integer
 
     ''' <summary>
     ''' Queues a copy request. iMethod: 0 un-publish changes, 1 publish list, 2 publish changes.
     ''' iTableID 128 stands for all tables. lRequestID: -1 console or schedule, 0 synchronize all,
-    ''' above 0 a remote request, whose table is then marked Started.
+    ''' above 0 a remote request, whose table is marked Started when this job runs.
     ''' </summary>
     Public Sub TriggerDataCopyJob(ByVal iTableID As Integer, ByVal iMethod As Integer, ByVal lRequestID As Integer, ByVal sKey As String)
         Dim oRequest As TableRequest
-        Dim sErr As String = ""
 
         ' An empty key reads as an empty queue, so a request without one is keyed by its table.
         If Len(sKey) = 0 Then sKey = CStr(iTableID)
-        oRequest.sKey = sKey : oRequest.iMethod = iMethod : oRequest.iTableID = iTableID
+        oRequest.sKey = sKey : oRequest.iMethod = iMethod : oRequest.iTableID = iTableID : oRequest.lRequestID = lRequestID
         SyncLock oTableRequestQueue
             oTableRequestQueue.Enqueue(oRequest)
         End SyncLock
-        If lRequestID > 0 Then UpdateStatusByTable(lRequestID, iTableID, clsMessHandler.TABLE_STATUS.Started, sErr)
     End Sub
 
     ' sKey comes back empty when no request waits.
@@ -570,7 +571,7 @@ ErrHnd:
             sKey = ""
             If oTableRequestQueue.Count = 0 Then Exit Sub
             Dim oRequest As TableRequest = oTableRequestQueue.Dequeue()
-            sKey = oRequest.sKey : iMethod = oRequest.iMethod : iTableID = oRequest.iTableID
+            sKey = oRequest.sKey : iMethod = oRequest.iMethod : iTableID = oRequest.iTableID : lCurrentRequestID = oRequest.lRequestID
         End SyncLock
     End Sub
 
@@ -588,7 +589,12 @@ ErrHnd:
     Public Sub HandleSynchronizing(ByVal sKey As String, ByVal iMethod As Integer, ByVal iTableID As Integer)
         On Error GoTo ErrHnd
         Dim sCmd As String
+        Dim sErr As String = ""
 
+        If lCurrentRequestID > 0 Then UpdateStatusByTable(lCurrentRequestID, iTableID, clsMessHandler.TABLE_STATUS.Started, sErr)
+        ' A remote calendar request (98, or 99 for an employee's calendar) runs as the calendar
+        ' table's sync.
+        If iTableID = 98 Or iTableID = 99 Then iTableID = 215
         If Not CheckBusComponentStatus(TableList(iTableID).clientBC) Then
             WriteToMessageBox(TimeOfDay, "Client bus component " & TableList(iTableID).clientBC & " of BDE " & TableList(iTableID).ERPTableID & " is not active.", MESSAGE_TYPE.FALUIRE_OR_ERROR)
             Exit Sub

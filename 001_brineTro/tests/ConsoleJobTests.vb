@@ -173,7 +173,8 @@ Public Class ConsoleJobTests
         End Try
     End Sub
 
-    'double-click on an expanded group, a client bus component, Save, Yes: every table of the group gets it
+    'double-click on an expanded group, a client bus component, Save, Yes: every table of the group gets
+    'it, the calendar outside the group keeps its own
     <Fact>
     Public Sub GroupDoubleClickAppliesOneClientBusComponentToItsTables()
         Try
@@ -186,7 +187,7 @@ Public Class ConsoleJobTests
                 oConsole.cmdSave.PerformClick()
             End Sub, {"Yes"})
             Assert.Equal({"Assign the bus component to all the tables?"}, oTexts)
-            Assert.Equal("BSS2000|BSS2000", Db("SELECT GROUP_CONCAT(BCname ORDER BY tableid SEPARATOR '|') FROM S3BCDETAILS"))
+            Assert.Equal("BSS2000|BSS2000|BSS1028", Db("SELECT GROUP_CONCAT(BCname ORDER BY tableid SEPARATOR '|') FROM S3BCDETAILS"))
             Assert.Equal("BSS2000", C.OnUi(Function() TableList(213).clientBC))
         Finally
             Exec(C, "UPDATE S3BCDETAILS SET BCname = ?, status = 1", "BSS1028")

@@ -94,6 +94,32 @@ Public Class PublishTests
         End Try
     End Sub
 
+    'the calendar table shows its calendar tab with implementationtype=1 (BStudio); Do Full Table
+    'Sync on it (BOL/BOR) sends the calendar request, whose create event replaces the days inside the
+    'BSSCalFrom/BSSCalTo window (the day after it stays), and the console shows the sync ending
+    <Fact>
+    Public Sub CalendarSyncFromTheConsole()
+        Assert.True(WaitFor(AddressOf Idle, 60))
+        Dim sRequestLog As String = sLogDir & "BDERequestLog.log", lRequests As Long = Length(sRequestLog)
+        Dim iMessages As Integer = C.OnUi(Function() ReadMessageBox().Length)
+        Exec(C, "DELETE FROM tcccp030")
+        For Each iDay As Integer In {10, 400}
+            Exec(C, "INSERT INTO tcccp030 (ccal, ract, stdt) VALUES (?, ?, ?)", "CAL01", "EMP001", Today.AddDays(iDay))
+        Next
+        C.OnUi(Sub() PC.ImplimentationType = "1")
+        Try
+            ClickNode(215)
+            Assert.Equal("True|60|90", C.OnUi(Function() oConsole.TSConfig.TabPages.Contains(oConsole.tabCalendarforLN) & "|" & oConsole.DatePickerFrom.Value & "|" & oConsole.DatePickerTo.Value))
+        Finally
+            C.OnUi(Sub() PC.ImplimentationType = "0")
+        End Try
+        C.OnUi(Sub() oConsole.cmdFullTable.PerformClick())
+        Assert.True(WaitFor(Function() Messages(iMessages).Contains("Sync completed for BDE: Calendar_v3.") AndAlso Idle(), 60), Messages(iMessages))
+        Assert.Contains("Sync initiated for Calendars", Messages(iMessages))
+        Assert.Contains("Request 1028||215||1||", Tail(sRequestLog, lRequests))
+        Assert.Equal("0|1", CStr(C.Scalar("SELECT CONCAT(SUM(stdt < CURDATE() + INTERVAL 90 DAY), '|', SUM(stdt > CURDATE() + INTERVAL 90 DAY)) FROM tcccp030")))
+    End Sub
+
     'Publish changes on two tables, one after the other: the second request waits for the first to
     'end; a delete published for an order removes its rows
     <Fact>

@@ -17,18 +17,35 @@ Public Class RemoteRequestTests
         Return C.OnUi(Function() oHandler.IsCopyTaskComplete(iRequest))
     End Function
 
-    'copy a table and a set of tables, follow them through the queue until they are done, close them
+    Private Function Messages(ByVal iFrom As Integer) As String
+        Return C.OnUi(Function() ReadMessageBox().Substring(iFrom))
+    End Function
+
+    'the requests the publish tool has logged
+    Private Function ToolRequests() As Integer
+        Dim sLog As String = C.AppDir & "\log\ServiceScheduler\BDERequestLog.log"
+        Return If(File.Exists(sLog), Split(File.ReadAllText(sLog), "Request 1028||").Length, 1)
+    End Function
+
+    Private Sub WaitWhileStarted(ByVal ParamArray aRequests() As Integer)
+        Dim dEnd As Date = Now.AddSeconds(90)
+        While Array.Exists(aRequests, Function(i) Status(i) = 2) And Now < dEnd
+            Thread.Sleep(500)
+        End While
+    End Sub
+
+    'copy a table and then a set with the same table: the set ends only after its own two jobs (the
+    'end of the first request's sync of 213 is not the end of the set's), close them
     <Fact>
     Public Sub CopyTablesAndFollowTheRequests()
         Dim sErr As String = ""
-        Dim iTable As Integer = C.OnUi(Function() oHandler.CopyTable(212, 1, sErr))
+        Dim iRequests As Integer = ToolRequests()
+        Dim iTable As Integer = C.OnUi(Function() oHandler.CopyTable(213, 2, sErr))
         Dim iSet As Integer = C.OnUi(Function() oHandler.CopySetOfTables({0, 212, 213}, {0, 1, 2}, sErr))
         Assert.True(iTable > 0 And iSet = iTable + 1, sErr)
         Assert.Equal(2, Status(iSet))
-        Dim dEnd As Date = Now.AddSeconds(90)
-        While (Status(iTable) = 2 Or Status(iSet) = 2) And Now < dEnd
-            Thread.Sleep(500)
-        End While
+        WaitWhileStarted(iSet)
+        Assert.Equal(3, ToolRequests() - iRequests)
         Assert.Equal(4, Status(iTable))
         Assert.Equal(4, Status(iSet))
         C.OnUi(Sub() oHandler.CloseRemoteRequest(iTable))
@@ -37,18 +54,19 @@ Public Class RemoteRequestTests
         Assert.Equal(999, Status(iSet))
     End Sub
 
-    'a calendar, or the calendar of an employee, is queued as table 98, or 99 with the employee as key
+    'a calendar, or the calendar of an employee, runs through the queue as the calendar table's sync
+    'and ends with it
     <Fact>
-    Public Sub CopyCalendarsAreQueued()
+    Public Sub CopyCalendarsRunAsTheCalendarSync()
         Dim sErr As String = ""
+        Dim iMessages As Integer = C.OnUi(Function() ReadMessageBox().Length)
         Dim iCalendar As Integer = C.OnUi(Function() oHandler.CopyCalendar("CAL01", 2, sErr))
         Dim iEmployee As Integer = C.OnUi(Function() oHandler.CopyCalendarOfEmployee("EMP001", "", 1, sErr))
         Assert.True(iCalendar > 0 And iEmployee = iCalendar + 1, sErr)
-        'the table ids of a request: marking 98 and 99 done completes them
-        Assert.True(C.OnUi(Function() oHandler.UpdateStatusByTable(iCalendar, 98, clsMessHandler.TABLE_STATUS.Completed, sErr)))
-        Assert.True(C.OnUi(Function() oHandler.UpdateStatusByTable(iEmployee, 99, clsMessHandler.TABLE_STATUS.Completed, sErr)))
+        WaitWhileStarted(iCalendar, iEmployee)
         Assert.Equal(4, Status(iCalendar))
         Assert.Equal(4, Status(iEmployee))
+        Assert.Equal(3, Split(Messages(iMessages), "Sync completed for BDE: Calendar_v3.").Length)
         C.OnUi(Sub() oHandler.CloseRemoteRequest(iCalendar))
         C.OnUi(Sub() oHandler.CloseRemoteRequest(iEmployee))
     End Sub

@@ -108,12 +108,14 @@ Module BDEDataCopyRequest
             Dim oRows As List(Of String()) = oTable.Rows.FindAll(Function(r) If(bChanges, ChangeOf(oTable, r) = sAction, oTable.Value(r, "_change") <> "delete"))
             If bChanges AndAlso oRows.Count = 0 AndAlso Not (sAction = "change" AndAlso iFiles = 0) Then Continue For
             iFiles += 1
+            ' a calendar's list comes as a create event: the console replaces its window's days
+            Dim sEvent As String = If(sAction = "list" And sEntity = "Calendar_v3", "create", sAction)
             Dim sXMLFile As String = Path.Combine(sFolder, sEntity & "_" & sStamp & "_" & iFiles & ".xml")
             Using oWriter As XmlWriter = XmlWriter.Create(sXMLFile & ".tmp", New XmlWriterSettings With {.Indent = True})
                 oWriter.WriteStartElement("BDEEvent")
                 oWriter.WriteStartElement("ControlArea")
                 oWriter.WriteElementString("eventEntity", sEntity)
-                oWriter.WriteElementString("eventAction", sAction)
+                oWriter.WriteElementString("eventAction", sEvent)
                 oWriter.WriteElementString("eventHasMoreBatches", "")
                 oWriter.WriteEndElement()
                 oWriter.WriteStartElement("DataArea")
@@ -124,7 +126,7 @@ Module BDEDataCopyRequest
             End Using
             ' renamed when complete, so the watcher never reads half a file
             File.Move(sXMLFile & ".tmp", sXMLFile)
-            Log(sLog, sEntity & ": " & oRows.Count & " record(s) published as " & sAction & " event to " & sXMLFile)
+            Log(sLog, sEntity & ": " & oRows.Count & " record(s) published as " & sEvent & " event to " & sXMLFile)
         Next
     End Sub
 

@@ -148,6 +148,16 @@ CREATE TABLE tssoc206 (
   upd_flag INT NOT NULL DEFAULT 0
 );
 
+-- Calendar days of a resource (Calendar_v3): the calendar, the resource and the day's start.
+CREATE TABLE tcccp030 (
+  ccal     VARCHAR(9) NOT NULL,
+  ract     VARCHAR(9) NOT NULL,
+  stdt     DATETIME NOT NULL,
+  endt     DATETIME NULL,
+  upd_flag INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (ccal, ract, stdt)
+);
+
 CREATE TABLE tssoc200_audit (orno VARCHAR(9), upd_flag INT);
 CREATE TABLE tssoc210_audit (orno VARCHAR(9), acln INT, upd_flag INT);
 CREATE TABLE tssoc206_audit (orno VARCHAR(9), acln INT, upd_flag INT);

@@ -1,9 +1,10 @@
 -- Seed data for one service-scheduler (product 1028) setup: group "BSS", tables 212 (service
--- order header tssoc200, BDE ServiceOrder_V3) and 213 (activity tssoc210, BDE
--- ServiceOrderActivity), schedule HOURLY, their mapping rows and a few data rows.
+-- order header tssoc200, BDE ServiceOrder_V3), 213 (activity tssoc210, BDE
+-- ServiceOrderActivity) and 215 (calendar days tcccp030, BDE Calendar_v3), schedule HOURLY, their
+-- mapping rows and a few data rows.
 
 -- comp 0 means "not yet set": the console stores the company of its bus component on start.
-INSERT INTO tsparameters (comp, Bsscal, BSSCalFrom, BSSCalTo) VALUES (0, 60, 30, 90);
+INSERT INTO tsparameters (comp, Bsscal, BSSCalFrom, BSSCalTo) VALUES (0, 60, 60, 90);
 
 INSERT INTO PARAMETERS (PARAM_NAME, PARAM_VALUE, PARAMNAME, PARAMVALUE) VALUES
   ('BackOfficeApplication', 'LN', 'BackOfficeApplication', 'LN'),
@@ -25,6 +26,9 @@ INSERT INTO tstables (tableid, tablename, erptableid, erptableidbolbor, bdenameb
    127, 0, 'LN', 0, 0, 0, 0, 100, 10, 1000, 300, 600, 0, 'BOLBOR'),
   (213, 'tssoc210', 'tssoc210', 'ServiceOrderActivity', 'ServiceOrderActivity', 'ServiceOrderActivity',
    'ServiceOrderActivity', '1028', 0, 0, 0, 0, NULL, NULL, NULL,
+   NULL, 0, 'LN', 0, 0, 0, 0, 100, 10, 1000, 300, 600, 0, 'BOLBOR'),
+  (215, 'tcccp030', 'tcccp030', 'Calendar_v3', 'Calendar_v3', 'Calendar_v3',
+   'Calendar_v3', '1028', 0, 0, 0, 0, NULL, NULL, NULL,
    NULL, 0, 'LN', 0, 0, 0, 0, 100, 10, 1000, 300, 600, 0, 'BOLBOR');
 
 -- Parents sort before their children (order by nodekey).
@@ -32,17 +36,20 @@ INSERT INTO tstreenodes (nodekey, parentnode, label, tableid, groupid, productid
   ('N1',     '',     'TREE0001', NULL, NULL,  '1028'),
   ('N1.1',   'N1',   'TREE0002', NULL, 'BSS', '1028'),
   ('N1.1.1', 'N1.1', 'TREE0003', 212,  'BSS', '1028'),
-  ('N1.1.2', 'N1.1', 'TREE0004', 213,  'BSS', '1028');
+  ('N1.1.2', 'N1.1', 'TREE0004', 213,  'BSS', '1028'),
+  ('N1.2',   'N1',   'TREE0005', 215,  'BSS', '1028');
 
 INSERT INTO tsi18ntext (label, text) VALUES
   ('TREE0001', 'Service Scheduler'),
   ('TREE0002', 'Service Orders'),
   ('TREE0003', 'Service Order Headers'),
-  ('TREE0004', 'Service Order Activities');
+  ('TREE0004', 'Service Order Activities'),
+  ('TREE0005', 'Calendars');
 
 INSERT INTO S3BCDETAILS (tableid, BCname, publisherBC, ProductID, status) VALUES
   (212, 'BSS1028', 'LN100', '1028', 1),
-  (213, 'BSS1028', 'LN100', '1028', 1);
+  (213, 'BSS1028', 'LN100', '1028', 1),
+  (215, 'BSS1028', 'LN100', '1028', 1);
 
 -- PK: 0 NONE, 1 PK, 2 REFKey, 3 DuplicateField. BDEXMLTagName is the record element of the
 -- published XML, BDEFieldName its child element (the 003 field names).
@@ -66,7 +73,14 @@ INSERT INTO tsERPBDEDBMAPLN (implementationType, BDEXMLTagName, BDEFieldName, DB
   ('COMMON', 'ServiceOrderActivity', 'serviceOrderActivityEngineer', 'emno', 'tssoc210', 0, 'String', 'String'),
   ('COMMON', 'ServiceOrderActivity', 'serviceOrderActivityPlannedStartTime', 'psdt', 'tssoc210', 0, 'Date', 'Date'),
   ('COMMON', 'ServiceOrderActivity', 'serviceOrderActivityPlannedFinishTime', 'pfdt', 'tssoc210', 0, 'Date', 'Date'),
-  ('COMMON', 'ServiceOrderActivity', 'activityDuration', 'dura', 'tssoc210', 0, 'Decimal', 'Decimal');
+  ('COMMON', 'ServiceOrderActivity', 'activityDuration', 'dura', 'tssoc210', 0, 'Decimal', 'Decimal'),
+  -- the calendar's code has no column of its own: its first 8 characters (CCAL) become ccal and
+  -- the rest ract of each day (XMLToDBUpdate's calendar special case)
+  ('COMMON', 'Calendar_v3', 'calendarCode', 'CCAL', 'NOT_IMPLEMENTED', 1, 'String', 'String'),
+  ('COMMON', 'Availability', 'calendarCode', 'ccal', 'tcccp030', 1, 'String', 'String'),
+  ('COMMON', 'Availability', 'CCAL', 'ract', 'tcccp030', 1, 'String', 'String'),
+  ('COMMON', 'Availability', 'startTime', 'stdt', 'tcccp030', 1, 'Date', 'Date'),
+  ('COMMON', 'Availability', 'endTime', 'endt', 'tcccp030', 0, 'Date', 'Date');
 
 INSERT INTO tsERPDBENUMLN (TABLENAME, FIELDNAME, ERPENUMNAME, ERPENUMVALUE) VALUES
   ('tssoc200', 'osta', 'free', 1), ('tssoc200', 'osta', 'planned', 2),
@@ -93,3 +107,8 @@ INSERT INTO tssoc210 (orno, acln, asta, dsca, emno, psdt, pfdt, dura, upd_flag) 
 INSERT INTO tssoc206 (orno, acln, emno, upd_flag) VALUES
   ('SO0000001', 10, 'EMP001', 0),
   ('SO0000002', 10, 'EMP002', 0);
+
+-- Days of the calendar: one inside the BSSCalFrom/BSSCalTo window around today, one after it.
+INSERT INTO tcccp030 (ccal, ract, stdt, endt, upd_flag) VALUES
+  ('CAL01', 'EMP001', CURDATE() + INTERVAL 10 DAY + INTERVAL 8 HOUR, CURDATE() + INTERVAL 10 DAY + INTERVAL 16 HOUR, 0),
+  ('CAL01', 'EMP001', CURDATE() + INTERVAL 400 DAY + INTERVAL 8 HOUR, CURDATE() + INTERVAL 400 DAY + INTERVAL 16 HOUR, 0);
