@@ -37,14 +37,16 @@ INSERT INTO tstreenodes (nodekey, parentnode, label, tableid, groupid, productid
   ('N1.1',   'N1',   'TREE0002', NULL, 'BSS', '1028'),
   ('N1.1.1', 'N1.1', 'TREE0003', 212,  'BSS', '1028'),
   ('N1.1.2', 'N1.1', 'TREE0004', 213,  'BSS', '1028'),
-  ('N1.2',   'N1',   'TREE0005', 215,  'BSS', '1028');
+  ('N1.2',   'N1',   'TREE0005', NULL, 'BSS', '1028'),
+  ('N1.2.1', 'N1.2', 'TREE0006', 215,  'BSS', '1028');
 
 INSERT INTO tsi18ntext (label, text) VALUES
   ('TREE0001', 'Service Scheduler'),
   ('TREE0002', 'Service Orders'),
   ('TREE0003', 'Service Order Headers'),
   ('TREE0004', 'Service Order Activities'),
-  ('TREE0005', 'Calendars');
+  ('TREE0005', 'Calendars'),
+  ('TREE0006', 'Calendar Days');
 
 INSERT INTO S3BCDETAILS (tableid, BCname, publisherBC, ProductID, status) VALUES
   (212, 'BSS1028', 'LN100', '1028', 1),
