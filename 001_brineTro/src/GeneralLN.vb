@@ -565,6 +565,12 @@ ErrHnd:
         End SyncLock
     End Sub
 
+    ' The table whose sync a request's table id runs as: a remote calendar request (98, or 99 for an
+    ' employee's calendar) runs as the calendar table, 215.
+    Public Function SyncTableOf(ByVal iTableID As Integer) As Integer
+        Return IIf(iTableID = 98 Or iTableID = 99, 215, iTableID)
+    End Function
+
     ' sKey comes back empty when no request waits.
     Public Sub GetNextRequestFromTableRequestQueue(ByRef sKey As String, ByRef iMethod As Integer, ByRef iTableID As Integer)
         SyncLock oTableRequestQueue
@@ -592,9 +598,7 @@ ErrHnd:
         Dim sErr As String = ""
 
         If lCurrentRequestID > 0 Then UpdateStatusByTable(lCurrentRequestID, iTableID, clsMessHandler.TABLE_STATUS.Started, sErr)
-        ' A remote calendar request (98, or 99 for an employee's calendar) runs as the calendar
-        ' table's sync.
-        If iTableID = 98 Or iTableID = 99 Then iTableID = 215
+        iTableID = SyncTableOf(iTableID)
         If Not CheckBusComponentStatus(TableList(iTableID).clientBC) Then
             WriteToMessageBox(TimeOfDay, "Client bus component " & TableList(iTableID).clientBC & " of BDE " & TableList(iTableID).ERPTableID & " is not active.", MESSAGE_TYPE.FALUIRE_OR_ERROR)
             Exit Sub

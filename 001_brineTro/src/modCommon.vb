@@ -278,13 +278,11 @@ Module modCommon
             Exit Sub
         End If
         TableSyncStatus(iTableID) = iStatus
-        ' The remote requests (BSS_RR_Collection) whose job for this table has started end with
-        ' it; a calendar request (98, 99) with the calendar table.
+        ' The remote requests (BSS_RR_Collection) whose job for this table has started end with it.
         If iStatus = SyncStatus.ssCompleted Or iStatus = SyncStatus.ssFailed Then
             For Each aRequest As clsMessHandler.StatusByTable() In BSS_RR_Collection
                 For i As Integer = 1 To UBound(aRequest)
-                    Dim iFor As Integer = IIf(aRequest(i).TableID = 98 Or aRequest(i).TableID = 99, 215, aRequest(i).TableID)
-                    If iFor = iTableID And aRequest(i).Status = clsMessHandler.TABLE_STATUS.Started Then aRequest(i).Status = IIf(iStatus = SyncStatus.ssCompleted, clsMessHandler.TABLE_STATUS.Completed, clsMessHandler.TABLE_STATUS.Failed)
+                    If SyncTableOf(aRequest(i).TableID) = iTableID And aRequest(i).Status = clsMessHandler.TABLE_STATUS.Started Then aRequest(i).Status = IIf(iStatus = SyncStatus.ssCompleted, clsMessHandler.TABLE_STATUS.Completed, clsMessHandler.TABLE_STATUS.Failed)
                 Next
             Next
         End If

@@ -17,10 +17,6 @@ Public Class RemoteRequestTests
         Return C.OnUi(Function() oHandler.IsCopyTaskComplete(iRequest))
     End Function
 
-    Private Function Messages(ByVal iFrom As Integer) As String
-        Return C.OnUi(Function() ReadMessageBox().Substring(iFrom))
-    End Function
-
     'the requests the publish tool has logged
     Private Function ToolRequests() As Integer
         Dim sLog As String = C.AppDir & "\log\ServiceScheduler\BDERequestLog.log"
@@ -66,7 +62,7 @@ Public Class RemoteRequestTests
         WaitWhileStarted(iCalendar, iEmployee)
         Assert.Equal(4, Status(iCalendar))
         Assert.Equal(4, Status(iEmployee))
-        Assert.Equal(3, Split(Messages(iMessages), "Sync completed for BDE: Calendar_v3.").Length)
+        Assert.Equal(3, Split(C.OnUi(Function() ReadMessageBox().Substring(iMessages)), "Sync completed for BDE: Calendar_v3.").Length)
         C.OnUi(Sub() oHandler.CloseRemoteRequest(iCalendar))
         C.OnUi(Sub() oHandler.CloseRemoteRequest(iEmployee))
     End Sub
