@@ -98,7 +98,7 @@ ErrHnd:
         For i = 1 To 328
 
             sTableName = TableList(i).TableName
-            sXMLFullPath = System.Reflection.Assembly.GetExecutingAssembly().Location.ToString & "JavaServer\XML\" & sTableName & ".xml"
+            sXMLFullPath = My.Application.Info.DirectoryPath & "\JavaServer\XML\" & sTableName & ".xml"
 
             Dim sWebDirPath As String
             sWebDirPath = PC.webdirectory & "\" & BSS_ERPCompany

@@ -55,9 +55,8 @@ Partial Public Class frmConsole
             HandleSaveDataQuestion()
             ' Initialize the In Use Flags so they do not block any records on shut down
             If g_Backend = 6 Then ' added for Web Services
-                ' Back end 6 resets the in-use flags instead of checking for pending jobs. The
-                ' pending-job check applies only to other back ends.
-                InitializeInUseFlags()
+                ' Back end 6 resets the in-use flags once the exit is confirmed below, instead of
+                ' checking for pending jobs. The pending-job check applies only to other back ends.
             Else
                 If AreAnyRemoteJobsPending() Or CopyJobsAreinProgress() Then
                     vb.MsgBox(GetI18NString("SLBL0255"), vb.MsgBoxStyle.Information)
@@ -130,13 +129,13 @@ L1:
 
             'To Save the pstartup settings Read Sars_control function for SynchLUN masterconfig configuration,
             If Len(LoginFileName) = 0 Then
-                ' Answering No closes the connection without saving the configuration and leaves
-                ' the handler before the steps below.
+                ' Answering No closes the connection without saving the configuration and skips
+                ' the steps below up to stopping the Java server and the exit.
                 If vb.MsgBox(GetI18NString("SLBL0148"), vb.MsgBoxStyle.YesNo + vb.MsgBoxStyle.Question) = vb.MsgBoxResult.No Then
                     g_oBssConn.Close()
                     g_oBssConn = Nothing
                     frmConsoleLoaded = False
-                    Exit Sub
+                    GoTo StopServer
                 End If
             End If
 
@@ -155,6 +154,7 @@ L1:
             frmConsoleLoaded = False
         End If
 
+StopServer:
         ' This runs whether or not the form finished loading.
         If g_Backend = 6 Then
             ' Close the socket connection
@@ -788,7 +788,7 @@ L1:
             oSavedTreeNode = oNewNode.Clone
 
             ' Add the children to the tree
-            While iCount = oNewNode.Nodes.Count
+            While iCount = 0
                 InsertTreeNode(sProductID, oNewNode.Name)
                 iCount = iCount + 1
             End While
@@ -805,7 +805,7 @@ L1:
 
 L1:
         'Close the recordset object
-        STPTreeNodes.Close()
+        If Not STPTreeNodes Is Nothing Then STPTreeNodes.Close()
         Dim oMethodBase As System.Reflection.MethodBase = System.Reflection.MethodBase.GetCurrentMethod
         Dim FatalError As String = "Error at " & _
                                     oMethodBase.Name & " " & Err.Description

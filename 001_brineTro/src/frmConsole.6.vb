@@ -457,6 +457,7 @@ ErrorHandler:
 
         If g_Backend = BACKEND_LN Then
             TableList(g_lCurrRecord).clientBC = txt_ClientBC.Text
+            TableList(g_lCurrRecord).publisherBC = txt_pubBC.Text
             TableList(g_lCurrRecord).BatchSize = CInt(txtBatchSize.Text)
             TableList(g_lCurrRecord).DestinationTimeout = CInt(txtDestinationTimeout.Text)
             TableList(g_lCurrRecord).SyncTimeout = CInt(txtSyncTimeout.Text)

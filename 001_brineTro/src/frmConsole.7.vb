@@ -431,7 +431,7 @@ AnCopyProcessIsBusy_err:
             For j = 1 To UBound(TableList) - 1
                 sTmpNodeKey = Trim(TableList(j).NodeKey)
                 If Len(sTmpNodeKey) > 0 Then
-                    ThisNode = TreeTables.Nodes.Find(TableList(j).NodeKey, True)(0)
+                    ThisNode = TreeTables.Nodes.Find(TableList(j).NodeKey, True).FirstOrDefault()
                     If Not ThisNode Is Nothing Then
                         If iBold = True Then
                             ThisNode.NodeFont = New System.Drawing.Font(ThisNode.NodeFont, System.Drawing.FontStyle.Bold)

@@ -624,7 +624,7 @@ ErrHnd:
         Exit Sub
 ErrHnd:
         WriteErrorToLogfile("Error at " & System.Reflection.MethodBase.GetCurrentMethod().Name & " " & Err.Description, 5, False)
-        rdr.Close()
+        If Not rdr Is Nothing Then rdr.Close()
     End Sub
 
 End Class

@@ -45,7 +45,7 @@ Err_Trap:
         GetCalFilterforLN = False
         sSQL = "SELECT * FROM tsparameters"
         datareader = getOdbcDataReaderObject(sSQL)
-        If Not datareader.HasRows Then Exit Function
+        If Not datareader.HasRows Then datareader.Close() : Exit Function
         datareader.Read()
         iPastDays = Integer.Parse(datareader("BSSCalFrom"))
         iDaysAhead = Integer.Parse(datareader("BSSCalTo"))

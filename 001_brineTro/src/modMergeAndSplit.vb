@@ -91,7 +91,7 @@ Failed:
         StrParam = " /F " & strFile & " /C " & sApp
         ' Starts another instance of this executable, with /F for the file and /C for the section
         ' name. Returns 1 once started, or 0 after showing the error.
-        j = Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "brineTro.exe") & " " & StrParam, AppWinStyle.NormalFocus)
+        j = Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "brineTro.exe") & """ " & StrParam, AppWinStyle.NormalFocus)
         executeConsole = 1
         Exit Function
 Failed:
@@ -137,16 +137,21 @@ Failed:
         cmdADOSMRep = New OdbcCommand(strCmndToQuery, cnADOSMRep)
         rdrADOSMRep = cmdADOSMRep.ExecuteReader()
 
-        ' Rows from the SMS source are added as read. The second pass, from the SS source, merges
-        ' its clients into the first row found for each publisher.
+        ' Rows from the SMS source give one row per publisher with its clients joined by ";". The
+        ' second pass, from the SS source, merges its clients into the row of each publisher.
         While rdrADOSMRep.Read()
             publisherBC = Trim(rdrADOSMRep("publisherBC"))
             ClientBC = Trim(rdrADOSMRep("BCName"))
 
-            row = tblMapBC.NewRow()
-            row("PublisherBusComp") = publisherBC
-            row("ClientBusComp") = ClientBC
-            tblMapBC.Rows.Add(row)
+            arrMapBC = tblMapBC.Select("PublisherBusComp='" & Replace(CStr(publisherBC), "'", "''") & "'")
+            If arrMapBC.Length = 0 Then
+                row = tblMapBC.NewRow()
+                row("PublisherBusComp") = publisherBC
+                row("ClientBusComp") = ClientBC
+                tblMapBC.Rows.Add(row)
+            Else
+                arrMapBC(0)("ClientBusComp") = arrMapBC(0)("ClientBusComp") & ";" & ClientBC
+            End If
         End While
         rdrADOSMRep.Close()
         cnADOSMRep.Close()
@@ -175,10 +180,9 @@ Failed:
                 tblMapBC.Rows.Add(row)
             Else
                 ClientBCs = arrMapBC(0)("ClientBusComp")
-                ' This is a case-insensitive substring test on the joined list, so a name
-                ' contained in one already listed is not appended; for example "Pay" is skipped
-                ' when "Payroll" is there.
-                If InStr(ClientBCs, ClientBC, CompareMethod.Text) = 0 Then
+                ' This is a case-insensitive test for a whole name of the joined list, so "Pay" is
+                ' appended when only "Payroll" is there.
+                If InStr(";" & ClientBCs & ";", ";" & ClientBC & ";", CompareMethod.Text) = 0 Then
                     'Add clientBC to the collection
                     arrMapBC(0)("ClientBusComp") = ClientBCs & ";" & ClientBC
                 End If
@@ -187,7 +191,8 @@ Failed:
             'VC_M #11 end
             tblMapBC.AcceptChanges()
         End While
-
+        rdrADOSMRep.Close()
+        cnADOSMRep.Close()
 
         For Each mapRow In tblMapBC.Rows
             'get the publisher businesscomponent
@@ -213,7 +218,7 @@ Failed:
             System.IO.File.WriteAllText(publisherFolder + "\eventdispatcher.properties", dpPropsContents)
 
             ' An error on a later publisher leaves the dispatchers already started still running.
-            Shell(publisherFolder + "\startEventDispatcher.bat", AppWinStyle.MinimizedFocus)
+            Shell("""" + publisherFolder + "\startEventDispatcher.bat""", AppWinStyle.MinimizedFocus)
         Next
 
         Return True

@@ -341,7 +341,7 @@ ErrHandler:
                 PC.tablequeuetimer = SittingsToSave
 
                 With frmConsole.GridInfo
-                    PC.gridcols = SittingsToSave
+                    PC.gridcols = String.Join(",", .Columns.Cast(Of DataGridViewColumn).Select(Function(c) CStr(c.Width * 100 \ .Width)))
                 End With
 
                 If frmConsole.mLogin.Checked = True Then

@@ -54,6 +54,7 @@ ErrHandler:
 			MsgBox("Can not Determine Group", MsgBoxStyle.Critical)
 			Exit Function
 		End If
+		oReader.Read()
 		szTheme = oReader("PARAMVALUE").ToString()
 		oReader.Close()
 
@@ -65,6 +66,7 @@ ErrHandler:
 			MsgBox("Can not Determine Group", MsgBoxStyle.Critical)
 			Return ""
 		End If
+		oReader.Read()
 		GetESRGroup = oReader("groupids3").ToString()
 		oReader.Close()
 		Exit Function
@@ -74,7 +76,7 @@ ErrHandler:
 		szError = "Error at " & oMethod.Name & " " & Err.Description
 		WriteErrorToLogfile(szError, 5, False)
 		GetESRGroup = ""
-		oReader.Close()
+		If Not oReader Is Nothing Then oReader.Close()
 	End Function
 
 	Public Function GetBSSGroup() As String

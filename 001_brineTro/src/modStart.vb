@@ -99,7 +99,7 @@ Module modStart
                         InitializePC()
                         If LoadConfiguration(RetString) Then
                             If PC.autologin = "1" Then
-                                Shell(IO.Path.Combine(My.Application.Info.DirectoryPath, "brineTro.exe") & " /F " & FileIO.FileSystem.GetName(RetString), AppWinStyle.NormalFocus)
+                                Shell("""" & IO.Path.Combine(My.Application.Info.DirectoryPath, "brineTro.exe") & """ /F " & FileIO.FileSystem.GetName(RetString), AppWinStyle.NormalFocus)
                                 bAutoLog = True
                             End If
                         End If
@@ -454,6 +454,7 @@ Error_Renamed:
         local_Data_adoRs = local_Data_adoCmd.ExecuteReader()
 
         If local_Data_adoRs.HasRows Then
+            local_Data_adoRs.Read()
 
             If (local_Data_adoRs.Item("comp") <> 0) And (local_Data_adoRs.Item("comp") <> (local_CompanyNumber__2)) Then
 

@@ -131,6 +131,7 @@ Public Class ConsoleJobTests
                 oConsole.ComboSchedule.Text = "HOURLY"
                 oConsole.optionClosedOrders.Checked = True
                 oConsole.txt_ClientBC.Text = "BSS2000"
+                oConsole.txt_pubBC.Text = "LN200"
                 oConsole.cmdSave.PerformClick()
             End Sub)
             Assert.Equal("90|120", C.OnUi(Function()
@@ -138,7 +139,7 @@ Public Class ConsoleJobTests
                 Run(oConsole, "GetCalFilterforLN", aArgs)
                 Return aArgs(0) & "|" & aArgs(1)
             End Function))
-            Assert.Equal("HOURLY|1|250|900|79|BSS2000", Db("SELECT CONCAT_WS('|', t.csch, reqd, batchsize, synctimeout, filterflag, BCname) FROM tstables t JOIN S3BCDETAILS b ON b.tableid = t.tableid WHERE t.tableid = 213"))
+            Assert.Equal("HOURLY|1|250|900|79|BSS2000|LN200", Db("SELECT CONCAT_WS('|', t.csch, reqd, batchsize, synctimeout, filterflag, BCname, publisherBC) FROM tstables t JOIN S3BCDETAILS b ON b.tableid = t.tableid WHERE t.tableid = 213"))
             'a batch size outside the table's limits (10 to 1000) is refused and nothing is written
             Dim oTexts As List(Of String) = Modal(C, Sub()
                 oConsole.txtBatchSize.Text = "5000"
@@ -148,7 +149,7 @@ Public Class ConsoleJobTests
             Assert.Equal("250", Db("SELECT batchsize FROM tstables WHERE tableid = 213"))
         Finally
             Exec(C, SEED_213)
-            Exec(C, "UPDATE S3BCDETAILS SET BCname = ? WHERE tableid = 213", "BSS1028")
+            Exec(C, "UPDATE S3BCDETAILS SET BCname = ?, publisherBC = ? WHERE tableid = 213", "BSS1028", "LN100")
             Exec(C, "UPDATE tsparameters SET BSSCalFrom = ?, BSSCalTo = ?", sCalendar.Split("|"c)(0), sCalendar.Split("|"c)(1))
             ClickNode("N1.1", {"No"})
         End Try
@@ -195,9 +196,12 @@ Public Class ConsoleJobTests
         End Try
     End Sub
 
+    'closing the window, answered No, keeps the in-use flags; Reset clears them
     <Fact>
     Public Sub ResetClearsTheInUseFlags()
         Exec(C, "UPDATE tstables SET in_use = 1")
+        Assert.Equal({GetI18NString("SLBL0358")}, Modal(C, Sub() oConsole.Close(), {"No"}))
+        Assert.Equal("3", Db("SELECT SUM(in_use) FROM tstables"))
         Dim oTexts As List(Of String) = Modal(C, Sub() oConsole.mReset.PerformClick(), {"Yes", "OK"})
         Assert.Equal(2, oTexts.Count)
         Assert.Equal("0", Db("SELECT SUM(in_use) FROM tstables"))
@@ -238,11 +242,56 @@ Public Class ConsoleJobTests
             Dim aLines As String() = File.ReadAllLines(sFile)
             Assert.Contains("timer=1", aLines)
             Assert.Contains("autologin=0", aLines)
+            'the grid's column widths, one value a column
+            Assert.Equal(C.OnUi(Function() oConsole.GridInfo.Columns.Count), aLines.Single(Function(l) l.StartsWith("gridcols=")).Split(","c).Length)
             Assert.EndsWith(GetI18NString("SLBL0446"), C.OnUi(Function() oConsole.StatusBarBss.Items(5).Text))
         Finally
             C.OnUi(oToggleAndSave)
         End Try
         Assert.Contains("autologin=1", File.ReadAllLines(sFile))
+    End Sub
+
+    'Generate XML: each table's file in JavaServer\XML goes into the company's web folder wrapped in VOMasterData
+    <Fact>
+    Public Sub XmlOfEachTableGoesWrappedIntoTheWebFolder()
+        Dim sWeb As String = Path.Combine(C.AppDir, "web"), sSource As String = Path.Combine(C.AppDir, "JavaServer", "XML", "tssoc200.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(sSource))
+        File.WriteAllText(sSource, "<tssoc200/>")
+        Dim sCompany As String = C.OnUi(Function() CStr(BSS_ERPCompany))
+        Directory.CreateDirectory(Path.Combine(sWeb, sCompany))
+        Dim sSaved As String = C.OnUi(Function() PC.webdirectory)
+        Try
+            C.OnUi(Sub()
+                       PC.webdirectory = sWeb
+                       GeneralLN.GenerateXMLFileForSMS()
+                   End Sub)
+            Dim aMade() As String = Directory.GetFiles(Path.Combine(sWeb, sCompany), "tssoc200-*.xml")
+            Assert.Single(aMade)
+            Assert.StartsWith("<VOMasterData COMP=""" & sCompany & """", File.ReadAllText(aMade(0)))
+            Assert.False(File.Exists(sSource))
+        Finally
+            C.OnUi(Sub() PC.webdirectory = sSaved)
+            Directory.Delete(sWeb, True)
+        End Try
+    End Sub
+
+    'bolding every table passes over a table whose node key is not in the tree
+    <Fact>
+    Public Sub BoldingAllTablesPassesOverAKeyWithoutNode()
+        Dim oBold As Func(Of Boolean) = Function() oConsole.TreeTables.Nodes.Find("N1.1.1", True)(0).NodeFont.Bold
+        C.OnUi(Sub()
+                   TableList(1).NodeKey = "N9.9"
+                   oConsole.HandleBoldingOfBssTree(128, True)
+               End Sub)
+        Try
+            Assert.True(C.OnUi(oBold))
+        Finally
+            C.OnUi(Sub()
+                       TableList(1).NodeKey = Nothing
+                       oConsole.HandleBoldingOfBssTree(128, False)
+                   End Sub)
+        End Try
+        Assert.False(C.OnUi(oBold))
     End Sub
 
     <Fact>

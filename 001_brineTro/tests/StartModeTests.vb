@@ -17,9 +17,10 @@ Public Class StartModeTests
             "owbuscomponent=cn=BSS1028, o=OpenWorld", "implementationtype=0", "logdirectory=/tmp"}) & vbLf
     End Function
 
-    ' A copy of the program (with the host stand-ins beside it) and its lib folder holding the files given.
+    ' A copy of the program (with the host stand-ins beside it) and its lib folder holding the files given,
+    ' in a folder whose name has a space.
     Private Function NewAppDir(ByVal ParamArray aFiles() As String) As String
-        Dim sDir As String = Path.Combine(Path.GetTempPath(), "brineTro-" & Guid.NewGuid().ToString("N"))
+        Dim sDir As String = Path.Combine(Path.GetTempPath(), "brineTro " & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(sDir & "/lib")
         For Each sFile As String In Directory.GetFiles(C.AppDir)
             File.Copy(sFile, Path.Combine(sDir, Path.GetFileName(sFile)))
@@ -53,7 +54,7 @@ Public Class StartModeTests
 
     ' Runs brineTro.exe from the folder, waits until bDone holds (at most 60 s), then ends its processes.
     Private Shared Sub RunUntil(ByVal sDir As String, ByVal sArgs As String, ByVal bDone As Func(Of Diagnostics.Process, Boolean))
-        Dim oInfo As New Diagnostics.ProcessStartInfo("mono", Path.Combine(sDir, "brineTro.exe") & " " & sArgs) With {
+        Dim oInfo As New Diagnostics.ProcessStartInfo("mono", """" & Path.Combine(sDir, "brineTro.exe") & """ " & sArgs) With {
             .WorkingDirectory = sDir, .UseShellExecute = False, .RedirectStandardInput = True}
         Using oProcess As Diagnostics.Process = Diagnostics.Process.Start(oInfo)
             Try
@@ -97,20 +98,26 @@ Public Class StartModeTests
     End Sub
 
     'a file with [SMS] and [SS]: a console per section, one Java server for both, a dispatcher per publisher
+    'with all its clients
     <Fact>
     Public Sub MergeAndSplitStartsConsolesJavaServerAndDispatchers()
         Dim sDir As String = NewAppDir("ms.sss", "[SMS]" & vbLf & Config("1") & "[SS]" & vbLf & Config("1"))
         Dim sProps As String = Path.Combine(sDir, "OAComponents", "LN100", "eventdispatcher.properties")
         Dim sSeen As String = ""
-        RunUntil(sDir, "/F " & sDir & "/lib/ms.sss", Function(oLauncher)
-                                                        sSeen &= String.Join("|", Processes(sDir).Values)
-                                                        Return File.Exists(Path.Combine(Path.GetDirectoryName(sProps), "eventdispatcher.log")) And sSeen.Contains("/C SMS") And sSeen.Contains("/C SS ")
-                                                    End Function)
+        Exec(C, "UPDATE S3BCDETAILS SET BCname = ? WHERE tableid = 215", "SS10")
+        Try
+            RunUntil(sDir, "/F " & sDir & "/lib/ms.sss", Function(oLauncher)
+                                                            sSeen &= String.Join("|", Processes(sDir).Values)
+                                                            Return File.Exists(Path.Combine(Path.GetDirectoryName(sProps), "eventdispatcher.log")) And sSeen.Contains("/C SMS") And sSeen.Contains("/C SS ")
+                                                        End Function)
+        Finally
+            Exec(C, "UPDATE S3BCDETAILS SET BCname = ? WHERE tableid = 215", "BSS1028")
+        End Try
         Assert.Contains("/lib/ms.sss /C SMS", sSeen)
         Assert.Contains("/lib/ms.sss /C SS ", sSeen)
         Assert.Equal(2, Split(JavaServerLog(sDir), "Serving product 1028").Length - 1)
         Assert.Contains("publisher=LN100", File.ReadAllText(sProps))
-        Assert.Contains("consumers=BSS1028", File.ReadAllText(sProps))
+        Assert.Contains("consumers=BSS1028;SS10" & vbLf, File.ReadAllText(sProps))
         Directory.Delete(sDir, True)
     End Sub
 
