@@ -213,7 +213,7 @@ ErrHnd:
         Dim currentMethod As MethodBase = MethodInfo.GetCurrentMethod()
         Dim sMsg As String = "Error at " & currentMethod.Name & " " & Err.Description
         WriteErrorToLogfile(sMsg, 5, False)
-        readerObj.Close()
+        If Not readerObj Is Nothing Then readerObj.Close()
 
     End Sub
     Public Sub PopulateBCCombo(ByVal iInt As Integer)
@@ -262,7 +262,7 @@ ErrHnd:
         Dim currentMethod As MethodBase = MethodInfo.GetCurrentMethod()
         Dim sMsg As String = "Error at " & currentMethod.Name & " " & Err.Description
         WriteErrorToLogfile(sMsg, 5, False)
-        readerObj.Close()
+        If Not readerObj Is Nothing Then readerObj.Close()
     End Sub
 
     Public Sub ToggleInUseFlag(ByVal iCurrRec As Integer, ByVal bSetUnset As Boolean)
@@ -378,6 +378,7 @@ ErrHnd:
         Dim currentMethod As MethodBase = MethodInfo.GetCurrentMethod()
         Dim sMsg As String = "Error at " & currentMethod.Name & " " & Err.Description
         WriteErrorToLogfile(sMsg, 5, False)
+        If Not readerObj Is Nothing Then readerObj.Close()
         Return ""
     End Function
 
@@ -401,6 +402,7 @@ ErrHnd:
         Dim currentMethod As MethodBase = MethodInfo.GetCurrentMethod()
         Dim sMsg As String = "Error at " & currentMethod.Name & " " & Err.Description
         WriteErrorToLogfile(sMsg, 5, False)
+        If Not readerObj Is Nothing Then readerObj.Close()
         Return bRetVal
     End Function
 

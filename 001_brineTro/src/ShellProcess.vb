@@ -66,6 +66,7 @@ Module ShellProcess
         End If
 
         lAns = CloseHandle(uPI.hProcess)
+        lAns = CloseHandle(uPI.hThread)
 
     End Sub
 

@@ -310,8 +310,10 @@ ErrHandler:
 		
 		' Open the database connection.
 		bOpen = open_connection
-		If bOpen = False Then _
-		Me.Close()
+		If bOpen = False Then
+			Me.Close()
+			Exit Sub
+		End If
 		
 		' fetch the standard TSTABLES table.
 		odtTsTables = GetTableData("tstables")

@@ -905,7 +905,7 @@ L1:
             Dim FatalError As String = "Error at " & _
                                         oMethodBase.Name & " " & exc.Message
             WriteErrorToLogfile(FatalError, 5, False)
-            oRdo.Close()
+            If Not oRdo Is Nothing Then oRdo.Close()
         End Try
 
     End Function

@@ -270,8 +270,8 @@ ErrorHandler:
     End Sub
 
     ''' <summary>
-    ''' A message appears when ReadSchedule fails with an error, or when the name is blank. An
-    ''' unknown non-blank name gets no message, and the info labels then show the reset defaults.
+    ''' A message appears when ReadSchedule fails with an error, or when a non-blank name has no
+    ''' row; the info labels then show the reset defaults. A blank name gets no message.
     ''' </summary>
     Private Sub FillInfoStringsForSchedule(ByVal iSchedule As String)
         On Error GoTo ErrorHandler
@@ -281,7 +281,7 @@ ErrorHandler:
             If Err.Number Then
                 MsgBox(Replace(GetI18NString("SLBL0224"), "%1", iSchedule) & vbCrLf & Err.Description)
             Else
-                If Len(Trim(iSchedule)) = 0 Then
+                If Len(Trim(iSchedule)) > 0 Then
                     MsgBox(Replace(GetI18NString("SLBL0224"), "%1", iSchedule))
                 End If
             End If

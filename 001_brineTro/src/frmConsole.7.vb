@@ -481,6 +481,7 @@ ErrorHandler:
                     If CheckNode.NodeFont.Bold = True Then Exit Sub
                     CheckNode = CheckNode.NextNode
                 Loop
+                If CheckNode.NodeFont.Bold = True Then Exit Sub
                 SelNode.Parent.Parent.NodeFont = New System.Drawing.Font(SelNode.Parent.Parent.NodeFont, System.Drawing.FontStyle.Regular)
             End If
         End If

@@ -381,8 +381,7 @@ L0:
             End Select
             
             GetSyncObjectStatusBOLBOR = status
-            ' These cleanup calls run only when no exception occurs. The Catch branch just returns
-            ' "---".
+            ' The Catch branch returns "---" and releases the manager as well.
             oRM.releaseAll()
             oRM.close()
             
@@ -391,6 +390,10 @@ L0:
             
         Catch ex As Exception
             GetSyncObjectStatusBOLBOR = "---"
+            If Not oRM Is Nothing Then
+                oRM.releaseAll()
+                oRM.close()
+            End If
         End Try
         
     End Function

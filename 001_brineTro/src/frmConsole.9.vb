@@ -303,6 +303,7 @@ ErrHandler: MsgBox("Unable to show the log file." & Err.Description)
             Else
                 mnuRetainDataSQL.Checked = False
             End If
+            DebugKey.Close()
 
         Catch ex As Exception
             WriteErrorToLogfile("InitalizeDebugMenu failed: Unable to Read the Retain XML value from registry!!!", 5, False)
@@ -316,7 +317,7 @@ ErrHandler: MsgBox("Unable to show the log file." & Err.Description)
             ElseIf (PC.SatelliteAppln = "4009") Then
                 sPath = My.Application.Info.DirectoryPath + "\JavaServer\Data\MobileService\backup"
             End If
-            If (sPath.Length > 0) Then
+            If (Len(sPath) > 0) Then
                 ' Kill raises an error when no file matches, so with an empty folder the failure
                 ' is logged and no success message is shown.
                 Kill(sPath + "\*.xml")

@@ -34,9 +34,9 @@ Friend Class frmEditConfiguration
         If txtwebdirectory.Text.Length > 0 Then
             oBrowseFolder.SelectedPath = txtwebdirectory.Text
         Else
-            oBrowseFolder.SelectedPath = (Application.ExecutablePath)
+            oBrowseFolder.SelectedPath = (Application.StartupPath)
         End If
-        ' On Cancel, the path set above is written back, which is the executable path when the box
+        ' On Cancel, the path set above is written back, which is the program's folder when the box
         ' was empty.
         oBrowseFolder.ShowDialog(Me)
         txtwebdirectory.Text = oBrowseFolder.SelectedPath
@@ -239,6 +239,7 @@ Friend Class frmEditConfiguration
         End If
         Exit Sub
 CleanExit:
+        cn.Close()
         Me.Cursor = Cursors.Default
 		' allow the user to change the settings even after a connection failure
 		Me.Enabled = True

@@ -156,7 +156,7 @@ Friend Class frmSchedule
         Dim sTmp As String
         sTmp = "Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description
         WriteErrorToLogfile(sTmp, 5, False)
-        rdoQry.Close()
+        If Not rdoQry Is Nothing Then rdoQry.Close()
     End Try
   End Sub
   Private Sub ComboSchedule_DropDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboSchedule.DropDown
@@ -513,6 +513,8 @@ frmSchedule_FormClosed_Error:
         Checkdays_2.Checked = True
         Checkdays_3.Checked = True
         Checkdays_4.Checked = True
+        Checkdays_5.Checked = False
+        Checkdays_6.Checked = False
     End Sub
     Private Sub MarkCustomDays(ByVal iRecurType As Integer)
         Dim jRecurType As Short
@@ -626,13 +628,15 @@ frmSchedule_FormClosed_Error:
 
     End Function
     Private Sub DeleteSchedule(ByRef iScheduleStr As String, ByRef ItemIndex As Integer)
-        ' With Resume Next, the combo item is removed even if either statement fails.
+        ' A failed delete keeps the combo item. With Resume Next, a failed clear of tstables still
+        ' removes it.
         On Error Resume Next
         myQuery = "DELETE FROM tssyncschedule WHERE csch = ?"
         Dim cmd As OdbcCommand = g_oBssConn.CreateCommand()
         cmd.CommandText = myQuery
         cmd.Parameters.AddWithValue("csch", iScheduleStr)
         cmd.ExecuteNonQuery()
+        If Err.Number Then Exit Sub
 
         ' Rows in tstables that pointed to the deleted schedule have their csch cleared to NULL.
         myQuery = "UPDATE tstables SET csch=NULL WHERE csch = ?"

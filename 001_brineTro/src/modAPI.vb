@@ -28,6 +28,7 @@ Module ModAPI
         ' GetValue returns Object and is converted implicitly because Option Strict is Off. A
         ' missing "Solution" value gives Nothing.
         GetPatchLevelFromRegistry = gvarLocalSrvSynKey.GetValue("Solution")
+        gvarLocalSrvSynKey.Close()
     End Function
 
     ' A value under the program's HKLM key; "" when the key or the value is missing.

@@ -14,7 +14,7 @@ Module modSatAppIntegration
 		Dim szSql As String = "SELECT PARAM_NAME, PARAM_VALUE FROM PARAMETERS WHERE PARAM_NAME = 'BackOfficeApplication'"
 
 		oReader = getOdbcDataReaderObject(szSql)
-		If oReader.HasRows Then
+		If oReader.Read() Then
 			szBackOffice = Trim(oReader("PARAM_VALUE").ToString())
 			oReader.Close()
 			' Doubling single quotes stops a quote in the parameter value from ending the SQL
@@ -22,12 +22,14 @@ Module modSatAppIntegration
 			szSql = "SELECT groupids3 FROM tsgrouping WHERE groupidsa ='" & Replace(szBackOffice, "'", "''") & "'"
 			szSql = szSql & " AND productid = '4010'"
 			oReader = getOdbcDataReaderObject(szSql)
-			If oReader.HasRows Then
+			If oReader.Read() Then
 				GetESVGroup = oReader("groupids3").ToString()
 				oReader.Close()
 				Exit Function
 			End If
 		End If
+		oReader.Close()
+		Return Nothing
 
 ErrHandler:
 		oMethod = System.Reflection.MethodBase.GetCurrentMethod()

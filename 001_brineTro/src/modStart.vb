@@ -246,6 +246,7 @@ Error_Renamed:
         End If
 
         If Not IsProperBowLink(connted) Then
+            connted.Close()
             Return False
         End If
 
@@ -280,6 +281,7 @@ Error_Renamed:
         Else
             MsgBox(Err.Description)
         End If
+        If Not connted Is Nothing Then connted.Close()
 
         Return False
 
