@@ -160,6 +160,7 @@ ErrHandler: MsgBox("Unable to show the log file." & Err.Description)
             End If
         Catch ex As Exception
             g_bDidJavaServerExitInternally = True
+            If Not g_oJavaServerProcess.HasExited Then g_oJavaServerProcess.Kill()
             g_oJavaServerProcess.Close()
             g_bIsJavaServerStarted = False
             MnuStartJavaServer.Enabled = True
