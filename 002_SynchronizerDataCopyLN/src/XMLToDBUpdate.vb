@@ -174,6 +174,7 @@ Public Class XMLToDBUpdate
                 iRowPointer = iRowPointer + 1
 
                 bRetvalue = ProcessRecordNode(xRecordNode, oPrimaryKeyColl, iRowPointer, oServiceOrderIDCollection)
+                If bRetvalue = False Then Exit For
 
             Next
 
@@ -399,7 +400,10 @@ Public Class XMLToDBUpdate
                         End If
 
                         sStep = " calling ProcessRecordNode()"
-                        ProcessRecordNode(oChildNode, oFieldCollection, iRowPointer, oServiceOrderIDCollection, oPrimaryKeyColl)
+                        If ProcessRecordNode(oChildNode, oFieldCollection, iRowPointer, oServiceOrderIDCollection, oPrimaryKeyColl) = False Then
+                            ProcessRecordNode = False
+                            Exit Function
+                        End If
                     End If
                 End If
             Next
@@ -496,7 +500,7 @@ Public Class XMLToDBUpdate
 
                     oCommand.eType = ""
 
-                    If g_BDEActionTaken = "delete" Or oData.BDEActionType = "delete" Then
+                    If g_BDEActionTaken = "delete" Or CType(oFieldsCollection.Item(iCount - 1), TABLEDATA).BDEActionType = "delete" Then
                         oCommand.sDeleteStmt = sDeleteSQL & " " & sCurrentWhereStmt & sOracleDelimitor
                         oCommand.sUpdateStmt = ""
                         oCommand.sInsertStmt = ""
@@ -981,7 +985,7 @@ Public Class XMLToDBUpdate
                 ' If ".", then convert to Integer
                 If sFieldVal.Contains(".") Then
 
-                    If Single.TryParse(sFieldVal.Trim, iIntegralValue) Then
+                    If Single.TryParse(sFieldVal.Trim, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, iIntegralValue) Then
 
                         sRetValue = iIntegralValue.ToString
                     Else
@@ -1161,6 +1165,8 @@ Public Class XMLToDBUpdate
                 sArray = sPeriod.Split("T")
                 sDate = sArray(0)
                 sTime = sArray(1)
+            Else
+                sDate = sPeriod
             End If
             If sDate.Length > 0 Then
                 If sDate.Contains("Y") Then
@@ -1435,7 +1441,7 @@ Public Class XMLToDBUpdate
                     oTempChangedDataVOM.SelectSingleNode("ROOT").AppendChild(GetXMLNode(oTempChangedDataVOM, sDBFieldName, sDBFieldValue))
                 End If
                 If Not sPreviousTableName = sCurrentTableName And Not sPreviousTableName = "" And Not sCurrentTableName = "" Then
-                    For i As Integer = 0 To oTempChangedDataVOM.SelectSingleNode("ROOT").ChildNodes.Count - 1
+                    For i As Integer = 0 To oTempChangedDataVOM.SelectSingleNode("ROOT").ChildNodes.Count - 2
                         sStep = "Merging the first XML"
                         oChangedDataVOM.SelectSingleNode("VOMasterData/" & sPreviousTableName & "/" & sManipulationLevel).AppendChild(oChangedDataVOM.ImportNode(oTempChangedDataVOM.SelectSingleNode("ROOT").ChildNodes.Item(i), True))
                     Next
@@ -1886,12 +1892,10 @@ Public Class XMLToDBUpdate
         sStdtFromEndCondition = ""
         Dim sDbDatePattern As String = "yyyy-mm-dd"
 
-        sSql = sSql.Replace("WHERE", "#")
-        sSql = sSql.Replace("AND", "&")
-
-        sSQLCommand = sSql.Split("#")
+        sSQLCommand = sSql.Split(New String() {" WHERE "}, 2, StringSplitOptions.None)
         sWhereConditionPart = sSQLCommand(1)
-        sWhereConditionPart1 = sWhereConditionPart.Split("&")
+        'the conjunctions between the conditions, not those inside the quoted key values
+        sWhereConditionPart1 = System.Text.RegularExpressions.Regex.Split(sWhereConditionPart, " AND (?=(?:[^']*'[^']*')*[^']*$)")
 
         GetBssCalFilter(sStdtFromStartCondition, sStdtFromEndCondition)
         If g_DatabaseType = DB_TYPE.ORACLE Then

@@ -23,6 +23,15 @@ Public Class XMLFileWatcherTests
     End Sub
 
     <Fact>
+    Public Sub RecordDeletedInAChangeBatchIsRemovedThoughTheNextIsKept()
+        F.Execute("INSERT INTO tssoc200 (orno, osta, upd_flag) VALUES (?, 3, 0)", "TST000006")
+
+        F.Drop("change_delete_then_keep.xml")
+
+        Assert.Equal(0, F.Rows("tssoc200", "TST000006"))
+    End Sub
+
+    <Fact>
     Public Sub FullListDropsTheRowsNotResentOnlyAfterTheLastBatch()
         'the console marks the rows with upd_Flag = 1 before it requests a full list
         F.Execute("INSERT INTO tssoc200 (orno, osta, upd_flag) VALUES (?, 3, 1)", "TST000002")
@@ -78,9 +87,10 @@ Public Class XMLFileWatcherTests
         Assert.Equal(0, F.Rows("tssoc206", "TST000005"))
     End Sub
 
-    <Fact>
-    Public Sub MobileServiceChangeWritesMasterDataWithEveryKeyOfTheTable()
+    'change_order.xml through XMLToDBUpdate for the mobile service (4009); returns the folder of its master data files
+    Private Function WriteMobileServiceMasterData() As String
         Dim sCompanyPath As String = Path.Combine(F.WebPath, "0")
+        If Directory.Exists(sCompanyPath) Then Directory.Delete(sCompanyPath, True)
         Directory.CreateDirectory(sCompanyPath)
         Dim oXML As New XmlDocument
         oXML.Load(F.DataFile("change_order.xml"))
@@ -92,6 +102,12 @@ Public Class XMLFileWatcherTests
             'the watcher's application (the settings are global)
             Call New SynchronizerDataCopyLN.XMLToDBUpdate().Initalize(F.SSS("1028"))
         End Try
+        Return sCompanyPath
+    End Function
+
+    <Fact>
+    Public Sub MobileServiceChangeWritesMasterDataWithEveryKeyOfTheTable()
+        Dim sCompanyPath As String = WriteMobileServiceMasterData()
 
         Dim oOut As New XmlDocument
         oOut.Load(Directory.GetFiles(sCompanyPath, "tssoc210-*.xml").Single())
@@ -99,5 +115,12 @@ Public Class XMLFileWatcherTests
         Assert.Equal("TST000004", oKey.Attributes("orno").Value)
         Assert.Equal("10", oKey.Attributes("acln").Value)
         Assert.Equal("M", oKey.Attributes("STATUS").Value)
+    End Sub
+
+    <Fact>
+    Public Sub MobileServiceMasterDataOfATableHoldsOnlyItsOwnFields()
+        Dim oOut As New XmlDocument
+        oOut.Load(Directory.GetFiles(WriteMobileServiceMasterData(), "tssoc200-*.xml").Single())
+        Assert.Equal({"orno", "osta", "dsca", "plst"}, oOut.SelectNodes("VOMasterData/tssoc200/orno/*").Cast(Of XmlNode).Select(Function(n) n.Name))
     End Sub
 End Class

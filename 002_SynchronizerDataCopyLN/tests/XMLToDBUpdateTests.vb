@@ -22,4 +22,15 @@ Public Class XMLToDBUpdateTests
         Assert.Throws(Of ApplicationException)(Function() oUpdate.ParseValueByDataType("acln", "ten", "Number", Nothing, ""))
         Assert.ThrowsAny(Of Exception)(Function() oUpdate.ParseValueByDataType("osta", "unknown", "Enum", New Collection, ""))
     End Sub
+
+    <Fact>
+    Public Sub NumberWithADecimalPartIsReadTheSameInACommaDecimalCulture()
+        Dim oCulture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.Equal("10", New SynchronizerDataCopyLN.XMLToDBUpdate().ParseValueByDataType("acln", "10.0", "Number", Nothing, ""))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = oCulture
+        End Try
+    End Sub
 End Class
