@@ -13,7 +13,6 @@ public class ActivityEngineerIterator : BdeIterator
 
   protected override BusinessDataEntity _createBde()
   {
-    ActivityEngineer bde = new ActivityEngineer();
-    return bde;
+    return new ActivityEngineer();
   }
 }

@@ -17,8 +17,7 @@ public class ServiceOrderActivityIterator : BdeIterator
   /// </summary>
   protected override BusinessDataEntity _createBde()
   {
-    ServiceOrderActivity bde = new ServiceOrderActivity();
-    return bde;
+    return new ServiceOrderActivity();
   }
 
 }

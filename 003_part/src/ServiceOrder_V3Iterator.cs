@@ -16,7 +16,6 @@ public class ServiceOrder_V3Iterator : BdeIterator
   /// </summary>
   protected override BusinessDataEntity _createBde()
   {
-    ServiceOrder_V3 bde = new ServiceOrder_V3();
-    return bde;
+    return new ServiceOrder_V3();
   }
 }
