@@ -73,9 +73,7 @@ public class ServiceOrder_V3 : BusinessDataEntity
   /// </summary>
   public void DeleteServiceOrderActivity(long p_serviceOrderActivityLineNumber)
   {
-    ServiceOrderActivity c;
-    c = new ServiceOrderActivity(p_serviceOrderActivityLineNumber);
-    deleteComponent(c);
+    deleteComponent(new ServiceOrderActivity(p_serviceOrderActivityLineNumber));
   }
 
   /// <summary>
@@ -138,9 +136,7 @@ public class ServiceOrder_V3 : BusinessDataEntity
   /// </summary>
   public void DeleteActivityEngineer(int p_assignmentLineNumber)
   {
-    ActivityEngineer c;
-    c = new ActivityEngineer(p_assignmentLineNumber);
-    deleteComponent(c);
+    deleteComponent(new ActivityEngineer(p_assignmentLineNumber));
   }
 
   public void DeleteActivityEngineer(
