@@ -2,8 +2,7 @@ using System;
 
 /// <summary>
 /// Engineer assignment line of a service order, the "ActivityEngineer" component row of
-/// ServiceOrder_V3. Rebuilt from what ServiceOrder_V3 calls, on the pattern of
-/// ServiceOrderActivity; it holds only its key, the int assignmentLineNumber.
+/// ServiceOrder_V3; it holds only its key, the int assignmentLineNumber.
 /// </summary>
 public class ActivityEngineer : OpenWorld.Adapter.BdeImpl.BusinessDataEntity
 {
