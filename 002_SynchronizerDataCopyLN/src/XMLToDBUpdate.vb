@@ -162,18 +162,18 @@ Public Class XMLToDBUpdate
         Dim xNodeList As System.Xml.XmlNodeList
         Dim sStep As String = ""
         Dim bRetvalue As Boolean = False
-        Dim oPrimaryKeyColl As Collection
+        Dim oFieldCollection As Collection
         Try
             sStep = "getting the Nodelist"
             xNodeList = oXMLDoc.DocumentElement.Item("DataArea").SelectNodes(sBDEName)
-            Dim oFieldCollection As New Collection
+            Dim oSQLCollection As New Collection
 
             sStep = "For each Node..."
-            oPrimaryKeyColl = New Collection
+            oFieldCollection = New Collection
             For Each xRecordNode In xNodeList
                 iRowPointer = iRowPointer + 1
 
-                bRetvalue = ProcessRecordNode(xRecordNode, oPrimaryKeyColl, iRowPointer, oServiceOrderIDCollection)
+                bRetvalue = ProcessRecordNode(xRecordNode, oFieldCollection, iRowPointer, oServiceOrderIDCollection)
                 If bRetvalue = False Then Exit For
 
             Next
@@ -187,26 +187,26 @@ Public Class XMLToDBUpdate
                 Return bRetvalue
             End If
 
-            If oPrimaryKeyColl.Count = 0 Then
+            If oFieldCollection.Count = 0 Then
                 If getControlAreaAttribute("eventHasMoreBatches") = "" Then
 
                     UpdateTableFlags()
                 End If
                 Return bRetvalue
             End If
-            oFieldCollection = MakeSQL(oPrimaryKeyColl)
+            oSQLCollection = MakeSQL(oFieldCollection)
             If g_CurrentAppln = 4009 And (g_BDEActionTaken <> "list") Then
-                WriteChangeDataXMLForMobileService(oPrimaryKeyColl)
+                WriteChangeDataXMLForMobileService(oFieldCollection)
             End If
 
 
             If WriteSQLStatementsToLogFile() = True Then
-                WriteCollectionToTextFile(oFieldCollection)
+                WriteCollectionToTextFile(oSQLCollection)
             End If
-            If ExecuteSQLCommands(oFieldCollection) Then
+            If ExecuteSQLCommands(oSQLCollection) Then
                 bRetvalue = True
             End If
-            oFieldCollection.Clear()
+            oSQLCollection.Clear()
             If g_CurrentAppln = 1028 Then
                 DeleteServiceOrderDataAsPerFilter(oServiceOrderIDCollection)
             End If
