@@ -226,7 +226,7 @@ Public Class XMLToDBUpdate
 
     Public Function ProcessRecordNode(ByVal oNode As System.Xml.XmlNode, ByRef oFieldCollection As Collection, ByRef iRowPointer As Integer, ByRef oServiceOrderIDCollection As Collection, Optional ByRef oPK As Collection = Nothing) As Boolean
         Dim sBDEName As String = ""
-        Dim sDBFIeldName As String = ""
+        Dim sFieldValue As String = ""
         Dim sDBFieldValue As String = ""
         Dim sDBColumnName As String = ""
         Dim sMappedTableName As String = ""
@@ -279,12 +279,12 @@ Public Class XMLToDBUpdate
                 If oChildNode.SelectNodes("*").Count = 0 Then
 
                     sBDEName = oChildNode.Name
-                    sDBFIeldName = oChildNode.InnerText
+                    sFieldValue = oChildNode.InnerText
                     oTableData.RowPointer = iRowPointer
                     oTableData.FieldName = sBDEName
-                    oTableData.FieldValue = sDBFIeldName
+                    oTableData.FieldValue = sFieldValue
                     sStep = " calling ParseToDBField()"
-                    sRetValue = ParseToDBField(sDBTableName, sBDEName, sDBFIeldName, sDBColumnName, sDBFieldValue, sMappedTableName, bIsPKKey, sUnformattedFieldValue)
+                    sRetValue = ParseToDBField(sDBTableName, sBDEName, sFieldValue, sDBColumnName, sDBFieldValue, sMappedTableName, bIsPKKey, sUnformattedFieldValue)
 
                     If sRetValue = False Then
                         sStep = oChildNode.InnerXml
@@ -296,7 +296,7 @@ Public Class XMLToDBUpdate
                     Select Case sDBTableName
                         Case "ServiceOrder_V3"
                             If sBDEName = "orderStatus" Then
-                                sOrderStatus = sDBFIeldName
+                                sOrderStatus = sFieldValue
                                 If IsValidStatus(sOrderStatus) = False Then
                                     sOrderNumber = oNode.SelectSingleNode("serviceOrderCode").InnerText
                                     oServiceOrderIDCollection.Add(sOrderNumber & "_", Nothing)
@@ -306,7 +306,7 @@ Public Class XMLToDBUpdate
 
                         Case "ServiceOrderActivity"
                             If sBDEName = "activityStatus" Then
-                                sOrderStatus = sDBFIeldName
+                                sOrderStatus = sFieldValue
                                 If IsValidStatus(sOrderStatus) = False Then
                                     sOrderNumber = oNode.ParentNode.SelectSingleNode("serviceOrderCode").InnerText
                                     sActivityLineNumber = oNode.SelectSingleNode("serviceOrderActivityLineNumber").InnerText
