@@ -1755,7 +1755,7 @@ Public Class XMLToDBUpdate
     ''' <remarks></remarks>
 
     Private Sub UpdateTstables(ByVal ResetIn_Use As Boolean)
-        Dim oDeleteSQLCommand As OdbcCommand
+        Dim oUpdateSQLCommand As OdbcCommand
         Dim sStep As String = ""
         Dim sLutm As String
         Dim sLastPL As String
@@ -1768,7 +1768,7 @@ Public Class XMLToDBUpdate
                 g_Connection.Open()
             End If
 
-            oDeleteSQLCommand = g_Connection.CreateCommand
+            oUpdateSQLCommand = g_Connection.CreateCommand
 
             If g_CurrentAppln = 4009 Then
 
@@ -1803,10 +1803,10 @@ Public Class XMLToDBUpdate
             Else
                 sSQLStmt = sSQLStmt & " where ERPTableIDBStudio = ?" & sOracleDelimitor
             End If
-            oDeleteSQLCommand.CommandText = sSQLStmt
-            oDeleteSQLCommand.Parameters.AddWithValue("@BDEName", sCurrentBDE)
+            oUpdateSQLCommand.CommandText = sSQLStmt
+            oUpdateSQLCommand.Parameters.AddWithValue("@BDEName", sCurrentBDE)
             sStep = sSQLStmt
-            oDeleteSQLCommand.ExecuteNonQuery()
+            oUpdateSQLCommand.ExecuteNonQuery()
             sStep = "non query executed"
 
         Catch ex As Exception
