@@ -1884,7 +1884,7 @@ Public Class XMLToDBUpdate
     'and have it check in if loop. 
     Private Function GetWhereConditionForCalendar(ByVal sSql As String) As String
         Dim sSQLCommand() As String
-        Dim sWhereConditionPart1() As String
+        Dim sWhereConditions() As String
         Dim sWhereConditionPart As String
         Dim sStdtFromStartCondition As String = ""
         Dim sStdtFromEndCondition As String = ""
@@ -1895,7 +1895,7 @@ Public Class XMLToDBUpdate
         sSQLCommand = sSql.Split(New String() {" WHERE "}, 2, StringSplitOptions.None)
         sWhereConditionPart = sSQLCommand(1)
         'the conjunctions between the conditions, not those inside the quoted key values
-        sWhereConditionPart1 = System.Text.RegularExpressions.Regex.Split(sWhereConditionPart, " AND (?=(?:[^']*'[^']*')*[^']*$)")
+        sWhereConditions = System.Text.RegularExpressions.Regex.Split(sWhereConditionPart, " AND (?=(?:[^']*'[^']*')*[^']*$)")
 
         GetBssCalFilter(sStdtFromStartCondition, sStdtFromEndCondition)
         If g_DatabaseType = DB_TYPE.ORACLE Then
@@ -1906,7 +1906,7 @@ Public Class XMLToDBUpdate
             sStdtFromStartCondition = "'" & sStdtFromStartCondition & "'"
             sStdtFromEndCondition = "'" & sStdtFromEndCondition & "'"
         End If
-        GetWhereConditionForCalendar = "WHERE " & sWhereConditionPart1(0) & " AND " & sWhereConditionPart1(1) & " AND stdt >=" & sStdtFromStartCondition & " AND stdt <= " & sStdtFromEndCondition
+        GetWhereConditionForCalendar = "WHERE " & sWhereConditions(0) & " AND " & sWhereConditions(1) & " AND stdt >=" & sStdtFromStartCondition & " AND stdt <= " & sStdtFromEndCondition
     End Function
 
     Private Sub GetBssCalFilter(ByRef dateFrom As String, ByRef dateTo As String)
