@@ -1818,7 +1818,6 @@ Public Class XMLToDBUpdate
         Dim dConvertedDate As Date
         Dim sHour As String
         Dim sMinutes As String
-        Dim sValueToBeReturned As String
         Try
             dConvertedDate = Date.Parse(sValue)
             sHour = dConvertedDate.Hour.ToString
@@ -1827,8 +1826,7 @@ Public Class XMLToDBUpdate
                 sMinutes = "0" & sMinutes
             End If
 
-            sValueToBeReturned = sHour & sMinutes
-            ConvertTimeToNumeric = sValueToBeReturned
+            ConvertTimeToNumeric = sHour & sMinutes
         Catch ex As Exception
             ConvertTimeToNumeric = "0"
         End Try
