@@ -162,18 +162,18 @@ Public Class XMLToDBUpdate
         Dim xNodeList As System.Xml.XmlNodeList
         Dim sStep As String = ""
         Dim bRetvalue As Boolean = False
-        Dim oPrimaryKeyColl As Collection
+        Dim oFieldCollection As Collection
         Try
             sStep = "getting the Nodelist"
             xNodeList = oXMLDoc.DocumentElement.Item("DataArea").SelectNodes(sBDEName)
-            Dim oFieldCollection As New Collection
+            Dim oSQLCollection As New Collection
 
             sStep = "For each Node..."
-            oPrimaryKeyColl = New Collection
+            oFieldCollection = New Collection
             For Each xRecordNode In xNodeList
                 iRowPointer = iRowPointer + 1
 
-                bRetvalue = ProcessRecordNode(xRecordNode, oPrimaryKeyColl, iRowPointer, oServiceOrderIDCollection)
+                bRetvalue = ProcessRecordNode(xRecordNode, oFieldCollection, iRowPointer, oServiceOrderIDCollection)
                 If bRetvalue = False Then Exit For
 
             Next
@@ -187,26 +187,26 @@ Public Class XMLToDBUpdate
                 Return bRetvalue
             End If
 
-            If oPrimaryKeyColl.Count = 0 Then
+            If oFieldCollection.Count = 0 Then
                 If getControlAreaAttribute("eventHasMoreBatches") = "" Then
 
                     UpdateTableFlags()
                 End If
                 Return bRetvalue
             End If
-            oFieldCollection = MakeSQL(oPrimaryKeyColl)
+            oSQLCollection = MakeSQL(oFieldCollection)
             If g_CurrentAppln = 4009 And (g_BDEActionTaken <> "list") Then
-                WriteChangeDataXMLForMobileService(oPrimaryKeyColl)
+                WriteChangeDataXMLForMobileService(oFieldCollection)
             End If
 
 
             If WriteSQLStatementsToLogFile() = True Then
-                WriteCollectionToTextFile(oFieldCollection)
+                WriteCollectionToTextFile(oSQLCollection)
             End If
-            If ExecuteSQLCommands(oFieldCollection) Then
+            If ExecuteSQLCommands(oSQLCollection) Then
                 bRetvalue = True
             End If
-            oFieldCollection.Clear()
+            oSQLCollection.Clear()
             If g_CurrentAppln = 1028 Then
                 DeleteServiceOrderDataAsPerFilter(oServiceOrderIDCollection)
             End If
@@ -226,7 +226,7 @@ Public Class XMLToDBUpdate
 
     Public Function ProcessRecordNode(ByVal oNode As System.Xml.XmlNode, ByRef oFieldCollection As Collection, ByRef iRowPointer As Integer, ByRef oServiceOrderIDCollection As Collection, Optional ByRef oPK As Collection = Nothing) As Boolean
         Dim sBDEName As String = ""
-        Dim sDBFIeldName As String = ""
+        Dim sFieldValue As String = ""
         Dim sDBFieldValue As String = ""
         Dim sDBColumnName As String = ""
         Dim sMappedTableName As String = ""
@@ -279,12 +279,12 @@ Public Class XMLToDBUpdate
                 If oChildNode.SelectNodes("*").Count = 0 Then
 
                     sBDEName = oChildNode.Name
-                    sDBFIeldName = oChildNode.InnerText
+                    sFieldValue = oChildNode.InnerText
                     oTableData.RowPointer = iRowPointer
                     oTableData.FieldName = sBDEName
-                    oTableData.FieldValue = sDBFIeldName
+                    oTableData.FieldValue = sFieldValue
                     sStep = " calling ParseToDBField()"
-                    sRetValue = ParseToDBField(sDBTableName, sBDEName, sDBFIeldName, sDBColumnName, sDBFieldValue, sMappedTableName, bIsPKKey, sUnformattedFieldValue)
+                    sRetValue = ParseToDBField(sDBTableName, sBDEName, sFieldValue, sDBColumnName, sDBFieldValue, sMappedTableName, bIsPKKey, sUnformattedFieldValue)
 
                     If sRetValue = False Then
                         sStep = oChildNode.InnerXml
@@ -296,7 +296,7 @@ Public Class XMLToDBUpdate
                     Select Case sDBTableName
                         Case "ServiceOrder_V3"
                             If sBDEName = "orderStatus" Then
-                                sOrderStatus = sDBFIeldName
+                                sOrderStatus = sFieldValue
                                 If IsValidStatus(sOrderStatus) = False Then
                                     sOrderNumber = oNode.SelectSingleNode("serviceOrderCode").InnerText
                                     oServiceOrderIDCollection.Add(sOrderNumber & "_", Nothing)
@@ -306,7 +306,7 @@ Public Class XMLToDBUpdate
 
                         Case "ServiceOrderActivity"
                             If sBDEName = "activityStatus" Then
-                                sOrderStatus = sDBFIeldName
+                                sOrderStatus = sFieldValue
                                 If IsValidStatus(sOrderStatus) = False Then
                                     sOrderNumber = oNode.ParentNode.SelectSingleNode("serviceOrderCode").InnerText
                                     sActivityLineNumber = oNode.SelectSingleNode("serviceOrderActivityLineNumber").InnerText
@@ -1755,7 +1755,7 @@ Public Class XMLToDBUpdate
     ''' <remarks></remarks>
 
     Private Sub UpdateTstables(ByVal ResetIn_Use As Boolean)
-        Dim oDeleteSQLCommand As OdbcCommand
+        Dim oUpdateSQLCommand As OdbcCommand
         Dim sStep As String = ""
         Dim sLutm As String
         Dim sLastPL As String
@@ -1768,7 +1768,7 @@ Public Class XMLToDBUpdate
                 g_Connection.Open()
             End If
 
-            oDeleteSQLCommand = g_Connection.CreateCommand
+            oUpdateSQLCommand = g_Connection.CreateCommand
 
             If g_CurrentAppln = 4009 Then
 
@@ -1803,10 +1803,10 @@ Public Class XMLToDBUpdate
             Else
                 sSQLStmt = sSQLStmt & " where ERPTableIDBStudio = ?" & sOracleDelimitor
             End If
-            oDeleteSQLCommand.CommandText = sSQLStmt
-            oDeleteSQLCommand.Parameters.AddWithValue("@BDEName", sCurrentBDE)
+            oUpdateSQLCommand.CommandText = sSQLStmt
+            oUpdateSQLCommand.Parameters.AddWithValue("@BDEName", sCurrentBDE)
             sStep = sSQLStmt
-            oDeleteSQLCommand.ExecuteNonQuery()
+            oUpdateSQLCommand.ExecuteNonQuery()
             sStep = "non query executed"
 
         Catch ex As Exception
@@ -1818,7 +1818,6 @@ Public Class XMLToDBUpdate
         Dim dConvertedDate As Date
         Dim sHour As String
         Dim sMinutes As String
-        Dim sValueToBeReturned As String
         Try
             dConvertedDate = Date.Parse(sValue)
             sHour = dConvertedDate.Hour.ToString
@@ -1827,8 +1826,7 @@ Public Class XMLToDBUpdate
                 sMinutes = "0" & sMinutes
             End If
 
-            sValueToBeReturned = sHour & sMinutes
-            ConvertTimeToNumeric = sValueToBeReturned
+            ConvertTimeToNumeric = sHour & sMinutes
         Catch ex As Exception
             ConvertTimeToNumeric = "0"
         End Try
@@ -1884,7 +1882,7 @@ Public Class XMLToDBUpdate
     'and have it check in if loop. 
     Private Function GetWhereConditionForCalendar(ByVal sSql As String) As String
         Dim sSQLCommand() As String
-        Dim sWhereConditionPart1() As String
+        Dim sWhereConditions() As String
         Dim sWhereConditionPart As String
         Dim sStdtFromStartCondition As String = ""
         Dim sStdtFromEndCondition As String = ""
@@ -1895,7 +1893,7 @@ Public Class XMLToDBUpdate
         sSQLCommand = sSql.Split(New String() {" WHERE "}, 2, StringSplitOptions.None)
         sWhereConditionPart = sSQLCommand(1)
         'the conjunctions between the conditions, not those inside the quoted key values
-        sWhereConditionPart1 = System.Text.RegularExpressions.Regex.Split(sWhereConditionPart, " AND (?=(?:[^']*'[^']*')*[^']*$)")
+        sWhereConditions = System.Text.RegularExpressions.Regex.Split(sWhereConditionPart, " AND (?=(?:[^']*'[^']*')*[^']*$)")
 
         GetBssCalFilter(sStdtFromStartCondition, sStdtFromEndCondition)
         If g_DatabaseType = DB_TYPE.ORACLE Then
@@ -1906,7 +1904,7 @@ Public Class XMLToDBUpdate
             sStdtFromStartCondition = "'" & sStdtFromStartCondition & "'"
             sStdtFromEndCondition = "'" & sStdtFromEndCondition & "'"
         End If
-        GetWhereConditionForCalendar = "WHERE " & sWhereConditionPart1(0) & " AND " & sWhereConditionPart1(1) & " AND stdt >=" & sStdtFromStartCondition & " AND stdt <= " & sStdtFromEndCondition
+        GetWhereConditionForCalendar = "WHERE " & sWhereConditions(0) & " AND " & sWhereConditions(1) & " AND stdt >=" & sStdtFromStartCondition & " AND stdt <= " & sStdtFromEndCondition
     End Function
 
     Private Sub GetBssCalFilter(ByRef dateFrom As String, ByRef dateTo As String)
