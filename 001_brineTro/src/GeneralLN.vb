@@ -304,7 +304,7 @@ ErrHnd:
 
         ' For ldbp 2 the statements are joined with ";" and wrapped in begin ... end; so they run
         ' as one block. Otherwise they are sent newline-separated as one batch.
-        If PC.ldbp = 2 Then sColSep = ";"
+        If PC.ldbp = DATABASE_PLATFORM.ORACLE Then sColSep = ";"
         Dim rows() As DataRow
         ' The column matched against depends on the implementation type.
         If iImplementationType = IMPLEMENTATION_TYPE.BOLBOR Then
@@ -320,7 +320,7 @@ ErrHnd:
         Next
         sRetVal = "Executing SQL " & sSql
 
-        If PC.ldbp = 2 Then
+        If PC.ldbp = DATABASE_PLATFORM.ORACLE Then
             sSql = "begin " & sSql & " end;"
         End If
         lReturnVal = OdbcExecuteNonQuery(sSql)

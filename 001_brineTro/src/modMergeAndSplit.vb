@@ -44,7 +44,7 @@ Canceling:
         strLogFileArg = GetAttributeValueFromSSSEx(sApp, "ldbp")
         ' When ldbp is 2, the DSN comes from getTNSName instead of the dsn key; it is called with
         ' an empty DSN, the user and the encoded password.
-        If Val(GetAttributeValueFromSSSEx(sApp, "ldbp")) = 2 Then
+        If Val(GetAttributeValueFromSSSEx(sApp, "ldbp")) = DATABASE_PLATFORM.ORACLE Then
             strDSNArg = getTNSName(strDSNArg, strUserArg, strPasswordArg)
         Else
             strDSNArg = GetAttributeValueFromSSSEx(sApp, "dsn")

@@ -255,7 +255,7 @@ Error_Renamed:
 
         frmConsole.frmConsole_Initalize()
         If frmConsole.frmConsoleLoaded Then
-            If g_Backend = 6 Then
+            If g_Backend = BACKEND_LN Then
                 If Len(sCurrentApplnConf) = 0 Then
                     ExecuteJavaServer()
                 End If
