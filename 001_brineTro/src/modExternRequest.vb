@@ -312,16 +312,16 @@ err_hand:
         ' with neither 4 nor 16. Any other mix, including no entries past slot 0, returns 0.
         For i = 1 To UBound(l_StatusArray)
             Select Case l_StatusArray(i).Status
-                Case 1, 2 ' Requested, Started
+                Case TABLE_STATUS.Requested, TABLE_STATUS.Started
                     l_AllComplete = False
                     Exit For
-                Case 16 'VC_M #9 begin
+                Case TABLE_STATUS.Failed 'VC_M #9 begin
                     l_AllCompletedwithFailure = True
                     'VC_M #9 end
-                Case 8
+                Case TABLE_STATUS.Redundant
                     l_AllCompletedwithFailuresBelowThree = True
 
-                Case 4
+                Case TABLE_STATUS.Completed
                     l_FlagForPartialCompletion = True
             End Select
         Next
