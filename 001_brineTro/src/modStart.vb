@@ -427,7 +427,7 @@ Error_Renamed:
         On Error GoTo Error_Renamed
 
         Dim local_CompanyNumber As Integer
-        Dim local_CompanyNumber__2 As Short
+        Dim local_ERPCompany As Short
         Dim local_Where As String
         Dim local_Data_adoRs As Odbc.OdbcDataReader
         Dim local_Data_adoCmd As Odbc.OdbcCommand
@@ -446,7 +446,7 @@ Error_Renamed:
 
         local_CompanyNumber = GetCompanyNumberFromOWDirectory(lvOWPath)
 
-        local_CompanyNumber__2 = CShort(CStr(local_CompanyNumber))
+        local_ERPCompany = CShort(CStr(local_CompanyNumber))
 
         local_ErrType = "DB"
         local_Where = "SELECT * FROM tsparameters"
@@ -458,10 +458,10 @@ Error_Renamed:
         If local_Data_adoRs.HasRows Then
             local_Data_adoRs.Read()
 
-            If (local_Data_adoRs.Item("comp") <> 0) And (local_Data_adoRs.Item("comp") <> (local_CompanyNumber__2)) Then
+            If (local_Data_adoRs.Item("comp") <> 0) And (local_Data_adoRs.Item("comp") <> (local_ERPCompany)) Then
 
                 local_ErrMessage = Replace(GetI18NString("SLBL0463"), "%1", vbCrLf, , , vbTextCompare)
-                local_ErrMessage = Replace(local_ErrMessage, "%2", Str(local_CompanyNumber__2), , , vbTextCompare)
+                local_ErrMessage = Replace(local_ErrMessage, "%2", Str(local_ERPCompany), , , vbTextCompare)
                 local_ErrMessage = Replace(local_ErrMessage, "%3", vbCrLf, , , vbTextCompare)
                 local_ErrMessage = Replace(local_ErrMessage, "%4", BSS_Database, , , vbTextCompare)
                 MsgBox(local_ErrMessage, MsgBoxStyle.Critical)
@@ -471,7 +471,7 @@ Error_Renamed:
                 If local_Data_adoRs.Item("comp") = 0 Then
                     local_Data_adoRs.Close()
 
-                    local_Data_adoCmd.CommandText = "update tsparameters set comp = " & CInt(local_CompanyNumber__2)
+                    local_Data_adoCmd.CommandText = "update tsparameters set comp = " & CInt(local_ERPCompany)
                     local_Data_adoCmd.ExecuteNonQuery()
                 End If
                 IsProperBowLink = True
@@ -484,7 +484,7 @@ Error_Renamed:
             local_Data_adoRs.Close()
         End If
 
-        BSS_ERPCompany = local_CompanyNumber__2
+        BSS_ERPCompany = local_ERPCompany
 
         msg = "Exit IsProperBowLink ..."
         LogMessage(msg)
