@@ -548,7 +548,7 @@ ErrHandler:
 		
 		Dim ConfigText As System.IO.StreamWriter
 		Dim bGotValidConfigFileName As Boolean
-		Dim CFfn_S3ConfigurationSettings As Integer
+		Dim nGetNameResult As Integer
 		Dim strFName As String
 		Dim sTemp As String
 		
@@ -596,10 +596,10 @@ ErrHandler:
                 ' again. Only 0 (name accepted) or -1 (cancelled or empty) ends the loop.
                 While bGotValidConfigFileName = False
                     ' Get Config File Name and check if it is empty
-                    CFfn_S3ConfigurationSettings = GetConfigFileNameWithPath(ConfigFilePath)
+                    nGetNameResult = GetConfigFileNameWithPath(ConfigFilePath)
 
                     ' 0: Got a name with path, -1: User either presed Esc or Cancel so we do not have a name
-                    If CFfn_S3ConfigurationSettings = 0 Or CFfn_S3ConfigurationSettings = -1 Then
+                    If nGetNameResult = 0 Or nGetNameResult = -1 Then
                         bGotValidConfigFileName = True
                     End If
                 End While
