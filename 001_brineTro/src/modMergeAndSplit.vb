@@ -26,22 +26,22 @@ Canceling:
 
     Public Function PrepareArgumentsForJavaServer(ByRef sApp As String) As String
         Dim Arguments As String = ""
-        Dim strSSSFileArg As String
+        Dim strApplnArg As String
         Dim strUserArg As String = ""
         Dim strPasswordArg As String = ""
-        Dim strLogFileArg As String
+        Dim strLdbpArg As String
         Dim strDSNArg As String
 
         strDSNArg = ""
-        strSSSFileArg = ""
-        strLogFileArg = ""
+        strApplnArg = ""
+        strLdbpArg = ""
 
-        strSSSFileArg = GetAttributeValueFromSSSEx(sApp, "SatelliteAppln")
+        strApplnArg = GetAttributeValueFromSSSEx(sApp, "SatelliteAppln")
         strUserArg = GetAttributeValueFromSSSEx(sApp, "user")
         ' The Java server gets the EncodePWD form of the stored password, while ExecuteDispatcher
         ' passes the DecodePWD form to ODBC.
         strPasswordArg = EncodePWD(GetAttributeValueFromSSSEx(sApp, "password"))
-        strLogFileArg = GetAttributeValueFromSSSEx(sApp, "ldbp")
+        strLdbpArg = GetAttributeValueFromSSSEx(sApp, "ldbp")
         ' When ldbp is 2, the DSN comes from getTNSName instead of the dsn key; it is called with
         ' an empty DSN, the user and the encoded password.
         If Val(GetAttributeValueFromSSSEx(sApp, "ldbp")) = DATABASE_PLATFORM.ORACLE Then
@@ -53,11 +53,11 @@ Canceling:
         ' b, user c, password d and log e give "a;b;c;d;e". A value containing ; or " would shift
         ' the fields the server reads.
         Arguments = """" & _
-            strSSSFileArg & ";" & _
+            strApplnArg & ";" & _
             strDSNArg & ";" & _
             strUserArg & ";" & _
             strPasswordArg & ";" & _
-            strLogFileArg & """"
+            strLdbpArg & """"
 
         PrepareArgumentsForJavaServer = Arguments
 
