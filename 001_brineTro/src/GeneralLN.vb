@@ -495,7 +495,7 @@ ErrHnd:
             oKey.SetValue("dsn", PC.dsn)
             oKey.SetValue("user", PC.user)
             oKey.SetValue("database", cn.Database)
-            oKey.SetValue("ldbp", CStr(PC.ldbp))
+            oKey.SetValue("ldbp", PC.ldbp)
             oKey.SetValue("DBMachineName", PC.DBMachineName)
             oKey.Close()
         Catch ex As Exception
