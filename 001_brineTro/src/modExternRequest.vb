@@ -159,11 +159,7 @@ Module modExternRequest
     End Function
 
     Public Function IsCopyTaskComplete(ByVal lRequest_ID As Integer) As Integer
-        Dim l_Res As Integer
-
-        l_Res = IsRRComplete(lRequest_ID)
-
-        IsCopyTaskComplete = l_Res
+        IsCopyTaskComplete = IsRRComplete(lRequest_ID)
     End Function
 
     Public Function UpdateStatusByTable(ByVal lRequest_ID As Integer, ByVal i_Table_id As Integer, ByVal i_Status As Integer, ByRef o_Err_Mess As String) As Boolean

@@ -549,7 +549,6 @@ ErrHandler:
 		Dim ConfigText As System.IO.StreamWriter
 		Dim bGotValidConfigFileName As Boolean
 		Dim nGetNameResult As Integer
-		Dim strFName As String
 		Dim sTemp As String
 		
 		SaveConfiguration = False
@@ -637,8 +636,7 @@ ErrHandler:
             sTemp = "password"
             ' The password is encoded before it is written. LoadConfiguration decodes it on the
             ' file path.
-            strFName = EncodePWD(PC.password)
-            Call WritePropertyToFile(ConfigText, sTemp, strFName)
+            Call WritePropertyToFile(ConfigText, sTemp, EncodePWD(PC.password))
             sTemp = "savepass"
             Call WritePropertyToFile(ConfigText, sTemp, PC.savepass)
             sTemp = "autologin"

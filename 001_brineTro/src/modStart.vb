@@ -79,7 +79,7 @@ Module modStart
             Directory.CreateDirectory(strConfigFileParentFolder)
         End If
 
-        Dim sFileName, RetString As String
+        Dim RetString As String
         Dim bAutoLog As Boolean
 
         bAutoLog = False
@@ -87,8 +87,7 @@ Module modStart
             Dim strFiles() As String = Directory.GetFiles((strConfigFileParentFolder))
             For Each strFile As String In strFiles
 
-                sFileName = strFile
-                RetString = sFileName
+                RetString = strFile
 
                 If Right(RetString, 4) = ".sss" Then
                     LoginFile = RetString
