@@ -216,13 +216,13 @@ ErrHnd:
         If Not readerObj Is Nothing Then readerObj.Close()
 
     End Sub
-    Public Sub PopulateBCCombo(ByVal iInt As Integer)
+    Public Sub PopulateBCCombo(ByVal iWhichCombo As Integer)
         Dim readerObj As OdbcDataReader
         On Error GoTo ErrHnd
 
         Dim strSql, lastItem As String
 
-        If iInt = 1 Then
+        If iWhichCombo = 1 Then
             ' The current text is saved before Clear and restored afterwards, so refilling the
             ' list keeps what the user typed.
             lastItem = oConsole.txt_ClientBC.Text
@@ -240,7 +240,7 @@ NextRecClient:
             oConsole.txt_ClientBC.Text = lastItem
             readerObj.Close()
 
-        ElseIf iInt = 2 Then
+        ElseIf iWhichCombo = 2 Then
             lastItem = oConsole.txt_pubBC.Text
             oConsole.txt_pubBC.Items.Clear()
 
