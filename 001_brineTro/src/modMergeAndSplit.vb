@@ -49,9 +49,9 @@ Canceling:
         Else
             strDSNArg = GetAttributeValueFromSSSEx(sApp, "dsn")
         End If
-        ' Builds one quoted argument of five semicolon-separated fields. For example, file a, dsn
-        ' b, user c, password d and log e give "a;b;c;d;e". A value containing ; or " would shift
-        ' the fields the server reads.
+        ' Builds one quoted argument of five semicolon-separated fields. For example, satellite
+        ' application a, dsn b, user c, password d and ldbp e give "a;b;c;d;e". A value containing
+        ' ; or " would shift the fields the server reads.
         Arguments = """" & _
             strApplnArg & ";" & _
             strDSNArg & ";" & _
