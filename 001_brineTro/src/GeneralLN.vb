@@ -216,13 +216,13 @@ ErrHnd:
         If Not readerObj Is Nothing Then readerObj.Close()
 
     End Sub
-    Public Sub PopulateBCCombo(ByVal iInt As Integer)
+    Public Sub PopulateBCCombo(ByVal iWhichCombo As Integer)
         Dim readerObj As OdbcDataReader
         On Error GoTo ErrHnd
 
         Dim strSql, lastItem As String
 
-        If iInt = 1 Then
+        If iWhichCombo = 1 Then
             ' The current text is saved before Clear and restored afterwards, so refilling the
             ' list keeps what the user typed.
             lastItem = oConsole.txt_ClientBC.Text
@@ -240,7 +240,7 @@ NextRecClient:
             oConsole.txt_ClientBC.Text = lastItem
             readerObj.Close()
 
-        ElseIf iInt = 2 Then
+        ElseIf iWhichCombo = 2 Then
             lastItem = oConsole.txt_pubBC.Text
             oConsole.txt_pubBC.Items.Clear()
 
@@ -304,7 +304,7 @@ ErrHnd:
 
         ' For ldbp 2 the statements are joined with ";" and wrapped in begin ... end; so they run
         ' as one block. Otherwise they are sent newline-separated as one batch.
-        If PC.ldbp = 2 Then sColSep = ";"
+        If PC.ldbp = DATABASE_PLATFORM.ORACLE Then sColSep = ";"
         Dim rows() As DataRow
         ' The column matched against depends on the implementation type.
         If iImplementationType = IMPLEMENTATION_TYPE.BOLBOR Then
@@ -320,7 +320,7 @@ ErrHnd:
         Next
         sRetVal = "Executing SQL " & sSql
 
-        If PC.ldbp = 2 Then
+        If PC.ldbp = DATABASE_PLATFORM.ORACLE Then
             sSql = "begin " & sSql & " end;"
         End If
         lReturnVal = OdbcExecuteNonQuery(sSql)
@@ -495,7 +495,7 @@ ErrHnd:
             oKey.SetValue("dsn", PC.dsn)
             oKey.SetValue("user", PC.user)
             oKey.SetValue("database", cn.Database)
-            oKey.SetValue("ldbp", CStr(PC.ldbp))
+            oKey.SetValue("ldbp", PC.ldbp)
             oKey.SetValue("DBMachineName", PC.DBMachineName)
             oKey.Close()
         Catch ex As Exception

@@ -26,38 +26,38 @@ Canceling:
 
     Public Function PrepareArgumentsForJavaServer(ByRef sApp As String) As String
         Dim Arguments As String = ""
-        Dim strSSSFileArg As String
+        Dim strApplnArg As String
         Dim strUserArg As String = ""
         Dim strPasswordArg As String = ""
-        Dim strLogFileArg As String
+        Dim strLdbpArg As String
         Dim strDSNArg As String
 
         strDSNArg = ""
-        strSSSFileArg = ""
-        strLogFileArg = ""
+        strApplnArg = ""
+        strLdbpArg = ""
 
-        strSSSFileArg = GetAttributeValueFromSSSEx(sApp, "SatelliteAppln")
+        strApplnArg = GetAttributeValueFromSSSEx(sApp, "SatelliteAppln")
         strUserArg = GetAttributeValueFromSSSEx(sApp, "user")
         ' The Java server gets the EncodePWD form of the stored password, while ExecuteDispatcher
         ' passes the DecodePWD form to ODBC.
         strPasswordArg = EncodePWD(GetAttributeValueFromSSSEx(sApp, "password"))
-        strLogFileArg = GetAttributeValueFromSSSEx(sApp, "ldbp")
+        strLdbpArg = GetAttributeValueFromSSSEx(sApp, "ldbp")
         ' When ldbp is 2, the DSN comes from getTNSName instead of the dsn key; it is called with
         ' an empty DSN, the user and the encoded password.
-        If Val(GetAttributeValueFromSSSEx(sApp, "ldbp")) = 2 Then
+        If Val(GetAttributeValueFromSSSEx(sApp, "ldbp")) = DATABASE_PLATFORM.ORACLE Then
             strDSNArg = getTNSName(strDSNArg, strUserArg, strPasswordArg)
         Else
             strDSNArg = GetAttributeValueFromSSSEx(sApp, "dsn")
         End If
-        ' Builds one quoted argument of five semicolon-separated fields. For example, file a, dsn
-        ' b, user c, password d and log e give "a;b;c;d;e". A value containing ; or " would shift
-        ' the fields the server reads.
+        ' Builds one quoted argument of five semicolon-separated fields. For example, satellite
+        ' application a, dsn b, user c, password d and ldbp e give "a;b;c;d;e". A value containing
+        ' ; or " would shift the fields the server reads.
         Arguments = """" & _
-            strSSSFileArg & ";" & _
+            strApplnArg & ";" & _
             strDSNArg & ";" & _
             strUserArg & ";" & _
             strPasswordArg & ";" & _
-            strLogFileArg & """"
+            strLdbpArg & """"
 
         PrepareArgumentsForJavaServer = Arguments
 

@@ -548,8 +548,7 @@ ErrHandler:
 		
 		Dim ConfigText As System.IO.StreamWriter
 		Dim bGotValidConfigFileName As Boolean
-		Dim CFfn_S3ConfigurationSettings As Integer
-		Dim strFName As String
+		Dim nGetNameResult As Integer
 		Dim sTemp As String
 		
 		SaveConfiguration = False
@@ -596,10 +595,10 @@ ErrHandler:
                 ' again. Only 0 (name accepted) or -1 (cancelled or empty) ends the loop.
                 While bGotValidConfigFileName = False
                     ' Get Config File Name and check if it is empty
-                    CFfn_S3ConfigurationSettings = GetConfigFileNameWithPath(ConfigFilePath)
+                    nGetNameResult = GetConfigFileNameWithPath(ConfigFilePath)
 
                     ' 0: Got a name with path, -1: User either presed Esc or Cancel so we do not have a name
-                    If CFfn_S3ConfigurationSettings = 0 Or CFfn_S3ConfigurationSettings = -1 Then
+                    If nGetNameResult = 0 Or nGetNameResult = -1 Then
                         bGotValidConfigFileName = True
                     End If
                 End While
@@ -637,8 +636,7 @@ ErrHandler:
             sTemp = "password"
             ' The password is encoded before it is written. LoadConfiguration decodes it on the
             ' file path.
-            strFName = EncodePWD(PC.password)
-            Call WritePropertyToFile(ConfigText, sTemp, strFName)
+            Call WritePropertyToFile(ConfigText, sTemp, EncodePWD(PC.password))
             sTemp = "savepass"
             Call WritePropertyToFile(ConfigText, sTemp, PC.savepass)
             sTemp = "autologin"

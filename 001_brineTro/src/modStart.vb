@@ -79,7 +79,7 @@ Module modStart
             Directory.CreateDirectory(strConfigFileParentFolder)
         End If
 
-        Dim sFileName, RetString As String
+        Dim RetString As String
         Dim bAutoLog As Boolean
 
         bAutoLog = False
@@ -87,8 +87,7 @@ Module modStart
             Dim strFiles() As String = Directory.GetFiles((strConfigFileParentFolder))
             For Each strFile As String In strFiles
 
-                sFileName = strFile
-                RetString = sFileName
+                RetString = strFile
 
                 If Right(RetString, 4) = ".sss" Then
                     LoginFile = RetString
@@ -255,7 +254,7 @@ Error_Renamed:
 
         frmConsole.frmConsole_Initalize()
         If frmConsole.frmConsoleLoaded Then
-            If g_Backend = 6 Then
+            If g_Backend = BACKEND_LN Then
                 If Len(sCurrentApplnConf) = 0 Then
                     ExecuteJavaServer()
                 End If
@@ -427,7 +426,7 @@ Error_Renamed:
         On Error GoTo Error_Renamed
 
         Dim local_CompanyNumber As Integer
-        Dim local_CompanyNumber__2 As Short
+        Dim local_ERPCompany As Short
         Dim local_Where As String
         Dim local_Data_adoRs As Odbc.OdbcDataReader
         Dim local_Data_adoCmd As Odbc.OdbcCommand
@@ -446,7 +445,7 @@ Error_Renamed:
 
         local_CompanyNumber = GetCompanyNumberFromOWDirectory(lvOWPath)
 
-        local_CompanyNumber__2 = CShort(CStr(local_CompanyNumber))
+        local_ERPCompany = CShort(CStr(local_CompanyNumber))
 
         local_ErrType = "DB"
         local_Where = "SELECT * FROM tsparameters"
@@ -458,10 +457,10 @@ Error_Renamed:
         If local_Data_adoRs.HasRows Then
             local_Data_adoRs.Read()
 
-            If (local_Data_adoRs.Item("comp") <> 0) And (local_Data_adoRs.Item("comp") <> (local_CompanyNumber__2)) Then
+            If (local_Data_adoRs.Item("comp") <> 0) And (local_Data_adoRs.Item("comp") <> (local_ERPCompany)) Then
 
                 local_ErrMessage = Replace(GetI18NString("SLBL0463"), "%1", vbCrLf, , , vbTextCompare)
-                local_ErrMessage = Replace(local_ErrMessage, "%2", Str(local_CompanyNumber__2), , , vbTextCompare)
+                local_ErrMessage = Replace(local_ErrMessage, "%2", Str(local_ERPCompany), , , vbTextCompare)
                 local_ErrMessage = Replace(local_ErrMessage, "%3", vbCrLf, , , vbTextCompare)
                 local_ErrMessage = Replace(local_ErrMessage, "%4", BSS_Database, , , vbTextCompare)
                 MsgBox(local_ErrMessage, MsgBoxStyle.Critical)
@@ -471,7 +470,7 @@ Error_Renamed:
                 If local_Data_adoRs.Item("comp") = 0 Then
                     local_Data_adoRs.Close()
 
-                    local_Data_adoCmd.CommandText = "update tsparameters set comp = " & CInt(local_CompanyNumber__2)
+                    local_Data_adoCmd.CommandText = "update tsparameters set comp = " & CInt(local_ERPCompany)
                     local_Data_adoCmd.ExecuteNonQuery()
                 End If
                 IsProperBowLink = True
@@ -484,7 +483,7 @@ Error_Renamed:
             local_Data_adoRs.Close()
         End If
 
-        BSS_ERPCompany = local_CompanyNumber__2
+        BSS_ERPCompany = local_ERPCompany
 
         msg = "Exit IsProperBowLink ..."
         LogMessage(msg)
