@@ -54,7 +54,7 @@ Friend Class frmEditConfiguration
 
         Dim cn As New OdbcConnection
         Dim intRecordCnt As Short
-        Dim iRetVal As Integer
+        Dim iDatabasePlatform As Integer
         Dim rds As OdbcCommand
         Dim szNewDatabase As String
         Dim szTmp As String
@@ -85,9 +85,9 @@ Friend Class frmEditConfiguration
         ' The platform is matched by its localized item text. The first item gives 1 and the
         ' second gives 2, the same codes that ldbp maps back to combo indexes when loading.
         If Trim(ComboPlatform.Text) = GetI18NString("SLBL0464") Then
-            iRetVal = 1
+            iDatabasePlatform = DATABASE_PLATFORM.MICROSOFT_SQL_SERVER
         ElseIf Trim(ComboPlatform.Text) = GetI18NString("SLBL0259") Then
-            iRetVal = 2
+            iDatabasePlatform = DATABASE_PLATFORM.ORACLE
         Else
             MsgBox(GetI18NString("SLBL0264"), MsgBoxStyle.Information)
             GoTo CleanExit
@@ -109,12 +109,12 @@ Friend Class frmEditConfiguration
         End If
         ' Check the Validity of the Fields Entered by the User
 
-        If LogonsettingsOK(szApplication, iRetVal, Me.txtdsn.Text, Me.txtusername.Text, txtpassword.Text, txtmachine.Text, iSavePasswordFlagToBeSaved, iAutoLoginToBeSaved, Me.txtdatabase.Text, Me.txtconnection.Text, Me.txtLog.Text, Me.txtwebdirectory.Text) = False Then
+        If LogonsettingsOK(szApplication, iDatabasePlatform, Me.txtdsn.Text, Me.txtusername.Text, txtpassword.Text, txtmachine.Text, iSavePasswordFlagToBeSaved, iAutoLoginToBeSaved, Me.txtdatabase.Text, Me.txtconnection.Text, Me.txtLog.Text, Me.txtwebdirectory.Text) = False Then
             GoTo CleanExit
         End If
 
         ' Update the global variables based on what the user entered in the form.
-        SetGlobalVars(iRetVal, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, Me.txtdatabase.Text, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
+        SetGlobalVars(iDatabasePlatform, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, Me.txtdatabase.Text, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
                      Me.txtLog.Text)
 
         cn.ConnectionString = BSS_ConnectString
@@ -145,7 +145,7 @@ Friend Class frmEditConfiguration
         ' In this case we determine the database from the connection
 
         ' reload global variables
-        SetGlobalVars(iRetVal, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, szNewDatabase, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
+        SetGlobalVars(iDatabasePlatform, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, szNewDatabase, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
                      Me.txtLog.Text)
 
         If LocalDatabasePlatform = DATABASE_PLATFORM.MICROSOFT_SQL_SERVER Then
