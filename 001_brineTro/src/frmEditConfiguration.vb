@@ -190,7 +190,7 @@ Friend Class frmEditConfiguration
         ' so enable bssref.exe to connect to the database
 
 
-        UpdatePC(1)
+        UpdatePC(LOGON_SETTINGS)
 
 
         SaveParameters(cn)
@@ -222,7 +222,7 @@ Friend Class frmEditConfiguration
 
         If frmConsole.frmConsoleLoaded = True Then
             'Case 6 is denoting Web functionality
-            If g_Backend = 6 And Len(sCurrentApplnConf) = 0 Then
+            If g_Backend = BACKEND_LN And Len(sCurrentApplnConf) = 0 Then
                 ExecuteJavaServer()
             End If
 
@@ -247,7 +247,7 @@ CleanExit:
 	Private Sub ChkSavePass_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkSavePass.CheckStateChanged
 		' A CheckState of 1 means Checked. Auto login is only available with a saved password, and
 		' unchecking Save Password also clears auto login.
-		If ChkSavePass.CheckState = 1 Then ''checked
+		If ChkSavePass.CheckState = System.Windows.Forms.CheckState.Checked Then ''checked
 			ChkAutoLogin.Enabled = True
 		Else
 			ChkAutoLogin.CheckState = System.Windows.Forms.CheckState.Unchecked

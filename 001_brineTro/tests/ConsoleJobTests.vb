@@ -227,14 +227,14 @@ Public Class ConsoleJobTests
         End Try
     End Sub
 
-    'the check marks of Settings go into the .sss when the console closes (UpdatePC(2), SaveConfiguration)
+    'the check marks of Settings go into the .sss when the console closes (UpdatePC(UI_SETTINGS), SaveConfiguration)
     <Fact>
     Public Sub SettingsCheckMarksAreSavedToTheConfiguration()
         Dim sFile As String = C.AppDir & "/lib/bss.sss"
         Dim oToggleAndSave As Action = Sub()
                                            oConsole.mSync.PerformClick()
                                            oConsole.mLogin.PerformClick()
-                                           UpdatePC(2)
+                                           UpdatePC(UI_SETTINGS)
                                            SaveConfiguration(LoginFileName)
                                        End Sub
         Try
