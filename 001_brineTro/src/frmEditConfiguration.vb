@@ -344,15 +344,15 @@ CleanExit:
 	''' returns 0.
 	''' </summary>
 	Private Function determineComponentLength(ByVal i_buscomp As String) As Integer
-        Dim intLen As Integer
+        Dim iStart As Integer
         Dim i As Integer
-        Dim iChar5 As Integer
+        Dim iTextLen As Integer
         Dim iCount As Integer
 
-        intLen = 4
-        iChar5 = Len(i_buscomp)
+        iStart = 4
+        iTextLen = Len(i_buscomp)
 
-        For i = intLen To iChar5
+        For i = iStart To iTextLen
             If Mid(i_buscomp, i, 1) = "," Then
                 determineComponentLength = iCount
                 Exit For
