@@ -101,10 +101,10 @@ Friend Class frmSchedule
     Dim rdoQry As OdbcDataReader = Nothing
     Try
       myQuery = "SELECT * FROM tssyncschedule WHERE csch = ?"
-      Dim myReader As OdbcCommand = g_oBssConn.CreateCommand
-      myReader.CommandText = myQuery
-      myReader.Parameters.AddWithValue("csch", ComboSchedule.Text)
-      rdoQry = myReader.ExecuteReader()
+      Dim cmd As OdbcCommand = g_oBssConn.CreateCommand
+      cmd.CommandText = myQuery
+      cmd.Parameters.AddWithValue("csch", ComboSchedule.Text)
+      rdoQry = cmd.ExecuteReader()
 
       If Not rdoQry.HasRows Then
           MsgBox(GetI18NString("SLBL0284"))
@@ -248,8 +248,8 @@ frmSchedule_FormClosed_Error:
     Private Sub NewSchedule_ScheduleAdded(ByVal SchedCode As String, ByVal SchedDesc As String, ByRef ScheduleExists As Boolean) Handles NewSchedule.ScheduleAdded
         ' FindStringExact ignores case. Codes are stored trimmed and upper-cased. ScheduleExists
         ' is returned ByRef so the caller can tell that the code was a duplicate.
-        Dim x As Integer = ComboSchedule.FindStringExact(UCase(SchedCode))
-        If x <> -1 Then
+        Dim iIndex As Integer = ComboSchedule.FindStringExact(UCase(SchedCode))
+        If iIndex <> -1 Then
             ScheduleExists = True
             Exit Sub
         End If
@@ -583,9 +583,9 @@ frmSchedule_FormClosed_Error:
         iCombo.Items.Clear()
 
         myQuery = "SELECT csch FROM tssyncschedule order by csch"
-        Dim myReader As OdbcCommand = g_oBssConn.CreateCommand
-        myReader.CommandText = myQuery
-        rdoQry = myReader.ExecuteReader()
+        Dim cmd As OdbcCommand = g_oBssConn.CreateCommand
+        cmd.CommandText = myQuery
+        rdoQry = cmd.ExecuteReader()
 
         Do While rdoQry.Read
             iCombo.Items.Add(rdoQry.Item("csch"))
