@@ -153,9 +153,7 @@ Friend Class frmSchedule
 		FillHoldVariables(rdoQry.Item("rtyp"))
 		rdoQry.close()
     Catch e As Exception
-        Dim sTmp As String
-        sTmp = "Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description
-        WriteErrorToLogfile(sTmp, 5, False)
+        WriteErrorToLogfile("Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description, 5, False)
         If Not rdoQry Is Nothing Then rdoQry.Close()
     End Try
   End Sub
@@ -217,9 +215,7 @@ Friend Class frmSchedule
     On Error GoTo 0
     Exit Sub
 frmSchedule_Load_Error:
-    Dim sTmp As String
-    sTmp = "Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description
-    WriteErrorToLogfile(sTmp, 5, False)
+    WriteErrorToLogfile("Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description, 5, False)
 
     Me.Close()
   End Sub
@@ -240,9 +236,7 @@ frmSchedule_Load_Error:
         Exit Sub
 
 frmSchedule_FormClosed_Error:
-        Dim sTmp As String
-        sTmp = "Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description
-        WriteErrorToLogfile(sTmp, 5, False)
+        WriteErrorToLogfile("Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description, 5, False)
     End Sub
 
     Private Sub NewSchedule_ScheduleAdded(ByVal SchedCode As String, ByVal SchedDesc As String, ByRef ScheduleExists As Boolean) Handles NewSchedule.ScheduleAdded
@@ -258,7 +252,7 @@ frmSchedule_FormClosed_Error:
         ' The new code is appended at the end rather than in sorted position. Selecting it loads
         ' the row that was just inserted.
         ComboSchedule.SelectedIndex = ComboSchedule.Items.Count - 1
-        RaiseEvent NewScheduleAdded(CStr(SchedCode))
+        RaiseEvent NewScheduleAdded(SchedCode)
     End Sub
 
     Private Sub OptionCustom_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OptionCustom.CheckedChanged
@@ -684,9 +678,7 @@ frmSchedule_FormClosed_Error:
     End Sub
     Public Function GetCurrentDateTime() As String
         On Error GoTo LEmptyString:
-        Dim vCurrentDateTime As DateTime
-        vCurrentDateTime = Now
-        GetCurrentDateTime = vCurrentDateTime.ToString("yyyy-MM-dd HH:mm:ss")
+        GetCurrentDateTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
         If LocalDatabasePlatform = DATABASE_PLATFORM.ORACLE Then
             ' The TO_DATE mask matches the .NET format on the line above. For example, "2024-03-05
             ' 14:30:00" is parsed as a 24-hour time.
