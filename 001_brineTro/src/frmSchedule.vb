@@ -421,7 +421,7 @@ frmSchedule_FormClosed_Error:
     ' A new row gets these defaults: start and end both set to now, interval 0 minutes, the
     ' full-table method, and every-day recurrence. Only the code and description are bound as
     ' parameters.
-    myQuery = "INSERT INTO tssyncschedule (csch, dsca, sttm, smet, rint, rinu, rmet, entm, emet, rtyp) VALUES (?, ?, " & vCurrentDateTime & ", " & CStr(FULLTABLE) & ", " & CStr(0) & ", " & CStr(UNIT_MINUTES) & ", " & CStr(FULLTABLE) & ", " & vCurrentDateTime & ", " & CStr(0) & ", " & CStr(REC_EVERYDAY) & " )"
+    myQuery = "INSERT INTO tssyncschedule (csch, dsca, sttm, smet, rint, rinu, rmet, entm, emet, rtyp) VALUES (?, ?, " & vCurrentDateTime & ", " & CStr(FULLTABLE) & ", " & CStr(0) & ", " & CStr(UNIT_MINUTES) & ", " & CStr(FULLTABLE) & ", " & vCurrentDateTime & ", " & CStr(FULLTABLE) & ", " & CStr(REC_EVERYDAY) & " )"
 	        ' Name, Description, Start time, Start method, Repeat every (interval), Repeat interval unit, Repeat method, End time, End method, Recurrence type
 
         cmd = g_oBssConn.CreateCommand()
