@@ -27,7 +27,7 @@ Public Class StartTests
     'traces go to the log only with /T, errors always
     <Fact>
     Public Sub TracesNeedTheLogFlag()
-        Dim sSaved As Integer = LogFlag
+        Dim iSaved As Integer = LogFlag
         Try
             LogFlag = 0
             LogMessage("trace without flag")
@@ -35,7 +35,7 @@ Public Class StartTests
             LogFlag = 1
             LogMessage("trace with flag")
         Finally
-            LogFlag = sSaved
+            LogFlag = iSaved
         End Try
         Dim sLog As String = File.ReadAllText(C.AppDir & "/log/S3AppLog.log")
         Assert.DoesNotContain("trace without flag", sLog)
