@@ -54,7 +54,7 @@ Friend Class frmEditConfiguration
 
         Dim cn As New OdbcConnection
         Dim intRecordCnt As Short
-        Dim iRetVal As Integer
+        Dim iDatabasePlatform As Integer
         Dim rds As OdbcCommand
         Dim szNewDatabase As String
         Dim szTmp As String
@@ -85,9 +85,9 @@ Friend Class frmEditConfiguration
         ' The platform is matched by its localized item text. The first item gives 1 and the
         ' second gives 2, the same codes that ldbp maps back to combo indexes when loading.
         If Trim(ComboPlatform.Text) = GetI18NString("SLBL0464") Then
-            iRetVal = 1
+            iDatabasePlatform = DATABASE_PLATFORM.MICROSOFT_SQL_SERVER
         ElseIf Trim(ComboPlatform.Text) = GetI18NString("SLBL0259") Then
-            iRetVal = 2
+            iDatabasePlatform = DATABASE_PLATFORM.ORACLE
         Else
             MsgBox(GetI18NString("SLBL0264"), MsgBoxStyle.Information)
             GoTo CleanExit
@@ -109,12 +109,12 @@ Friend Class frmEditConfiguration
         End If
         ' Check the Validity of the Fields Entered by the User
 
-        If LogonsettingsOK(szApplication, iRetVal, Me.txtdsn.Text, Me.txtusername.Text, txtpassword.Text, txtmachine.Text, iSavePasswordFlagToBeSaved, iAutoLoginToBeSaved, Me.txtdatabase.Text, Me.txtconnection.Text, Me.txtLog.Text, Me.txtwebdirectory.Text) = False Then
+        If LogonsettingsOK(szApplication, iDatabasePlatform, Me.txtdsn.Text, Me.txtusername.Text, txtpassword.Text, txtmachine.Text, iSavePasswordFlagToBeSaved, iAutoLoginToBeSaved, Me.txtdatabase.Text, Me.txtconnection.Text, Me.txtLog.Text, Me.txtwebdirectory.Text) = False Then
             GoTo CleanExit
         End If
 
         ' Update the global variables based on what the user entered in the form.
-        SetGlobalVars(iRetVal, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, Me.txtdatabase.Text, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
+        SetGlobalVars(iDatabasePlatform, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, Me.txtdatabase.Text, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
                      Me.txtLog.Text)
 
         cn.ConnectionString = BSS_ConnectString
@@ -145,7 +145,7 @@ Friend Class frmEditConfiguration
         ' In this case we determine the database from the connection
 
         ' reload global variables
-        SetGlobalVars(iRetVal, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, szNewDatabase, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
+        SetGlobalVars(iDatabasePlatform, Me.txtdsn.Text, Me.txtusername.Text, Me.txtpassword.Text, szNewDatabase, Me.txtmachine.Text, Me.txtconnection.Text, Me.cmbImplimentationType.SelectedIndex, _
                      Me.txtLog.Text)
 
         If LocalDatabasePlatform = DATABASE_PLATFORM.MICROSOFT_SQL_SERVER Then
@@ -190,7 +190,7 @@ Friend Class frmEditConfiguration
         ' so enable bssref.exe to connect to the database
 
 
-        UpdatePC(1)
+        UpdatePC(LOGON_SETTINGS)
 
 
         SaveParameters(cn)
@@ -222,7 +222,7 @@ Friend Class frmEditConfiguration
 
         If frmConsole.frmConsoleLoaded = True Then
             'Case 6 is denoting Web functionality
-            If g_Backend = 6 And Len(sCurrentApplnConf) = 0 Then
+            If g_Backend = BACKEND_LN And Len(sCurrentApplnConf) = 0 Then
                 ExecuteJavaServer()
             End If
 
@@ -247,7 +247,7 @@ CleanExit:
 	Private Sub ChkSavePass_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkSavePass.CheckStateChanged
 		' A CheckState of 1 means Checked. Auto login is only available with a saved password, and
 		' unchecking Save Password also clears auto login.
-		If ChkSavePass.CheckState = 1 Then ''checked
+		If ChkSavePass.CheckState = System.Windows.Forms.CheckState.Checked Then ''checked
 			ChkAutoLogin.Enabled = True
 		Else
 			ChkAutoLogin.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -344,15 +344,15 @@ CleanExit:
 	''' returns 0.
 	''' </summary>
 	Private Function determineComponentLength(ByVal i_buscomp As String) As Integer
-        Dim intLen As Integer
+        Dim iStart As Integer
         Dim i As Integer
-        Dim iChar5 As Integer
+        Dim iTextLen As Integer
         Dim iCount As Integer
 
-        intLen = 4
-        iChar5 = Len(i_buscomp)
+        iStart = 4
+        iTextLen = Len(i_buscomp)
 
-        For i = intLen To iChar5
+        For i = iStart To iTextLen
             If Mid(i_buscomp, i, 1) = "," Then
                 determineComponentLength = iCount
                 Exit For

@@ -101,10 +101,10 @@ Friend Class frmSchedule
     Dim rdoQry As OdbcDataReader = Nothing
     Try
       myQuery = "SELECT * FROM tssyncschedule WHERE csch = ?"
-      Dim myReader As OdbcCommand = g_oBssConn.CreateCommand
-      myReader.CommandText = myQuery
-      myReader.Parameters.AddWithValue("csch", ComboSchedule.Text)
-      rdoQry = myReader.ExecuteReader()
+      Dim cmd As OdbcCommand = g_oBssConn.CreateCommand
+      cmd.CommandText = myQuery
+      cmd.Parameters.AddWithValue("csch", ComboSchedule.Text)
+      rdoQry = cmd.ExecuteReader()
 
       If Not rdoQry.HasRows Then
           MsgBox(GetI18NString("SLBL0284"))
@@ -153,9 +153,7 @@ Friend Class frmSchedule
 		FillHoldVariables(rdoQry.Item("rtyp"))
 		rdoQry.close()
     Catch e As Exception
-        Dim sTmp As String
-        sTmp = "Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description
-        WriteErrorToLogfile(sTmp, 5, False)
+        WriteErrorToLogfile("Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description, 5, False)
         If Not rdoQry Is Nothing Then rdoQry.Close()
     End Try
   End Sub
@@ -217,9 +215,7 @@ Friend Class frmSchedule
     On Error GoTo 0
     Exit Sub
 frmSchedule_Load_Error:
-    Dim sTmp As String
-    sTmp = "Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description
-    WriteErrorToLogfile(sTmp, 5, False)
+    WriteErrorToLogfile("Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description, 5, False)
 
     Me.Close()
   End Sub
@@ -240,16 +236,14 @@ frmSchedule_Load_Error:
         Exit Sub
 
 frmSchedule_FormClosed_Error:
-        Dim sTmp As String
-        sTmp = "Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description
-        WriteErrorToLogfile(sTmp, 5, False)
+        WriteErrorToLogfile("Error at " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " " & Err.Description, 5, False)
     End Sub
 
     Private Sub NewSchedule_ScheduleAdded(ByVal SchedCode As String, ByVal SchedDesc As String, ByRef ScheduleExists As Boolean) Handles NewSchedule.ScheduleAdded
         ' FindStringExact ignores case. Codes are stored trimmed and upper-cased. ScheduleExists
         ' is returned ByRef so the caller can tell that the code was a duplicate.
-        Dim x As Integer = ComboSchedule.FindStringExact(UCase(SchedCode))
-        If x <> -1 Then
+        Dim iIndex As Integer = ComboSchedule.FindStringExact(UCase(SchedCode))
+        If iIndex <> -1 Then
             ScheduleExists = True
             Exit Sub
         End If
@@ -258,7 +252,7 @@ frmSchedule_FormClosed_Error:
         ' The new code is appended at the end rather than in sorted position. Selecting it loads
         ' the row that was just inserted.
         ComboSchedule.SelectedIndex = ComboSchedule.Items.Count - 1
-        RaiseEvent NewScheduleAdded(CStr(SchedCode))
+        RaiseEvent NewScheduleAdded(SchedCode)
     End Sub
 
     Private Sub OptionCustom_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OptionCustom.CheckedChanged
@@ -427,7 +421,7 @@ frmSchedule_FormClosed_Error:
     ' A new row gets these defaults: start and end both set to now, interval 0 minutes, the
     ' full-table method, and every-day recurrence. Only the code and description are bound as
     ' parameters.
-    myQuery = "INSERT INTO tssyncschedule (csch, dsca, sttm, smet, rint, rinu, rmet, entm, emet, rtyp) VALUES (?, ?, " & vCurrentDateTime & ", " & CStr(FULLTABLE) & ", " & CStr(0) & ", " & CStr(UNIT_MINUTES) & ", " & CStr(FULLTABLE) & ", " & vCurrentDateTime & ", " & CStr(0) & ", " & CStr(REC_EVERYDAY) & " )"
+    myQuery = "INSERT INTO tssyncschedule (csch, dsca, sttm, smet, rint, rinu, rmet, entm, emet, rtyp) VALUES (?, ?, " & vCurrentDateTime & ", " & CStr(FULLTABLE) & ", " & CStr(0) & ", " & CStr(UNIT_MINUTES) & ", " & CStr(FULLTABLE) & ", " & vCurrentDateTime & ", " & CStr(FULLTABLE) & ", " & CStr(REC_EVERYDAY) & " )"
 	        ' Name, Description, Start time, Start method, Repeat every (interval), Repeat interval unit, Repeat method, End time, End method, Recurrence type
 
         cmd = g_oBssConn.CreateCommand()
@@ -583,9 +577,9 @@ frmSchedule_FormClosed_Error:
         iCombo.Items.Clear()
 
         myQuery = "SELECT csch FROM tssyncschedule order by csch"
-        Dim myReader As OdbcCommand = g_oBssConn.CreateCommand
-        myReader.CommandText = myQuery
-        rdoQry = myReader.ExecuteReader()
+        Dim cmd As OdbcCommand = g_oBssConn.CreateCommand
+        cmd.CommandText = myQuery
+        rdoQry = cmd.ExecuteReader()
 
         Do While rdoQry.Read
             iCombo.Items.Add(rdoQry.Item("csch"))
@@ -684,9 +678,7 @@ frmSchedule_FormClosed_Error:
     End Sub
     Public Function GetCurrentDateTime() As String
         On Error GoTo LEmptyString:
-        Dim vCurrentDateTime As DateTime
-        vCurrentDateTime = Now
-        GetCurrentDateTime = vCurrentDateTime.ToString("yyyy-MM-dd HH:mm:ss")
+        GetCurrentDateTime = Now.ToString("yyyy-MM-dd HH:mm:ss")
         If LocalDatabasePlatform = DATABASE_PLATFORM.ORACLE Then
             ' The TO_DATE mask matches the .NET format on the line above. For example, "2024-03-05
             ' 14:30:00" is parsed as a 24-hour time.
