@@ -571,7 +571,7 @@ Partial Class frmConsole
         '
         Me.mHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mBaaNSS})
         Me.mHelp.Name = "mHelp"
-        Me.mHelp.Size = New System.Drawing.Size(BORDER_HEIGHT, 20)
+        Me.mHelp.Size = New System.Drawing.Size(40, 20)
         Me.mHelp.Text = "&Help"
         '
         'mBaaNSS
@@ -745,11 +745,11 @@ Partial Class frmConsole
         Me.ComboSchedule.Cursor = System.Windows.Forms.Cursors.Default
         Me.ComboSchedule.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboSchedule.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.ComboSchedule.Location = New System.Drawing.Point(149, Closed_Renamed)
+        Me.ComboSchedule.Location = New System.Drawing.Point(149, 32)
         Me.ComboSchedule.Name = "ComboSchedule"
         Me.ComboSchedule.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ComboSchedule.Size = New System.Drawing.Size(112, 22)
-        Me.ComboSchedule.TabIndex = BORDER_HEIGHT
+        Me.ComboSchedule.TabIndex = 40
         '
         'lblSchedule
         '
@@ -757,7 +757,7 @@ Partial Class frmConsole
         Me.lblSchedule.Cursor = System.Windows.Forms.Cursors.Default
         Me.lblSchedule.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSchedule.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblSchedule.Location = New System.Drawing.Point(19, BORDER_HEIGHT)
+        Me.lblSchedule.Location = New System.Drawing.Point(19, 40)
         Me.lblSchedule.Name = "lblSchedule"
         Me.lblSchedule.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblSchedule.Size = New System.Drawing.Size(113, 17)
@@ -775,7 +775,7 @@ Partial Class frmConsole
         Me.lblAutoSync.Name = "lblAutoSync"
         Me.lblAutoSync.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblAutoSync.Size = New System.Drawing.Size(122, 17)
-        Me.lblAutoSync.TabIndex = Closed_Renamed
+        Me.lblAutoSync.TabIndex = 32
         Me.lblAutoSync.Tag = "SLBL0421"
         Me.lblAutoSync.Text = "Auto Synchronize"
         '
@@ -788,7 +788,7 @@ Partial Class frmConsole
         Me.CheckAutoSync.Location = New System.Drawing.Point(149, 8)
         Me.CheckAutoSync.Name = "CheckAutoSync"
         Me.CheckAutoSync.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.CheckAutoSync.Size = New System.Drawing.Size(29, SEPARATOR_WIDTH)
+        Me.CheckAutoSync.Size = New System.Drawing.Size(29, 25)
         Me.CheckAutoSync.TabIndex = 31
         Me.CheckAutoSync.UseVisualStyleBackColor = False
         '
@@ -811,7 +811,7 @@ Partial Class frmConsole
         Me.lblSchedDesc.Cursor = System.Windows.Forms.Cursors.Default
         Me.lblSchedDesc.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSchedDesc.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblSchedDesc.Location = New System.Drawing.Point(271, Closed_Renamed)
+        Me.lblSchedDesc.Location = New System.Drawing.Point(271, 32)
         Me.lblSchedDesc.Name = "lblSchedDesc"
         Me.lblSchedDesc.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblSchedDesc.Size = New System.Drawing.Size(178, 33)
@@ -828,7 +828,7 @@ Partial Class frmConsole
         Me.lblInfo31.Name = "lblInfo31"
         Me.lblInfo31.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblInfo31.Size = New System.Drawing.Size(94, 17)
-        Me.lblInfo31.TabIndex = SEPARATOR_WIDTH
+        Me.lblInfo31.TabIndex = 25
         Me.lblInfo31.Text = "<Info 31>"
         '
         'lblInfo32
@@ -840,7 +840,7 @@ Partial Class frmConsole
         Me.lblInfo32.Location = New System.Drawing.Point(140, 120)
         Me.lblInfo32.Name = "lblInfo32"
         Me.lblInfo32.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblInfo32.Size = New System.Drawing.Size(113, SEPARATOR_WIDTH)
+        Me.lblInfo32.Size = New System.Drawing.Size(113, 25)
         Me.lblInfo32.TabIndex = 24
         Me.lblInfo32.Text = "<Info 32>"
         '
@@ -853,7 +853,7 @@ Partial Class frmConsole
         Me.lblInfo33.Location = New System.Drawing.Point(261, 120)
         Me.lblInfo33.Name = "lblInfo33"
         Me.lblInfo33.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblInfo33.Size = New System.Drawing.Size(188, SEPARATOR_WIDTH)
+        Me.lblInfo33.Size = New System.Drawing.Size(188, 25)
         Me.lblInfo33.TabIndex = 23
         Me.lblInfo33.Text = "<Info 33>"
         '
@@ -1137,7 +1137,7 @@ Partial Class frmConsole
         Me.cmbFilterESRPriceBook.Cursor = System.Windows.Forms.Cursors.Default
         Me.cmbFilterESRPriceBook.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmbFilterESRPriceBook.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.cmbFilterESRPriceBook.Location = New System.Drawing.Point(103, BORDER_HEIGHT)
+        Me.cmbFilterESRPriceBook.Location = New System.Drawing.Point(103, 40)
         Me.cmbFilterESRPriceBook.Name = "cmbFilterESRPriceBook"
         Me.cmbFilterESRPriceBook.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.cmbFilterESRPriceBook.Size = New System.Drawing.Size(277, 22)
@@ -1244,7 +1244,7 @@ Partial Class frmConsole
         '
         'lblSyncObj
         '
-        Me.lblSyncObj.Location = New System.Drawing.Point(9, Closed_Renamed)
+        Me.lblSyncObj.Location = New System.Drawing.Point(9, 32)
         Me.lblSyncObj.Name = "lblSyncObj"
         Me.lblSyncObj.Size = New System.Drawing.Size(135, 17)
         Me.lblSyncObj.TabIndex = 66
@@ -1262,7 +1262,7 @@ Partial Class frmConsole
         Me.lblLastPL.Location = New System.Drawing.Point(168, 51)
         Me.lblLastPL.Name = "lblLastPL"
         Me.lblLastPL.Size = New System.Drawing.Size(196, 17)
-        Me.lblLastPL.TabIndex = Cancelled
+        Me.lblLastPL.TabIndex = 64
         '
         'lbl_LastPL
         '
@@ -1320,8 +1320,8 @@ Partial Class frmConsole
         '
         Me.lblClientBCMessage.Location = New System.Drawing.Point(16, 20)
         Me.lblClientBCMessage.Name = "lblClientBCMessage"
-        Me.lblClientBCMessage.Size = New System.Drawing.Size(484, BORDER_HEIGHT)
-        Me.lblClientBCMessage.TabIndex = Cancelled
+        Me.lblClientBCMessage.Size = New System.Drawing.Size(484, 40)
+        Me.lblClientBCMessage.TabIndex = 64
         Me.lblClientBCMessage.Text = "Please enter the bus component and click save to apply it to all the child nodes"
         '
         'ComboBCApplyToAll
@@ -1370,7 +1370,7 @@ Partial Class frmConsole
         '
         'DatePickerFrom
         '
-        Me.DatePickerFrom.Location = New System.Drawing.Point(227, Closed_Renamed)
+        Me.DatePickerFrom.Location = New System.Drawing.Point(227, 32)
         Me.DatePickerFrom.Maximum = New Decimal(New Integer() {2000, 0, 0, 0})
         Me.DatePickerFrom.Minimum = New Decimal(New Integer() {60, 0, 0, 0})
         Me.DatePickerFrom.Name = "DatePickerFrom"
@@ -1381,7 +1381,7 @@ Partial Class frmConsole
         'lblDateTo
         '
         Me.lblDateTo.AutoSize = True
-        Me.lblDateTo.Location = New System.Drawing.Point(136, Cancelled)
+        Me.lblDateTo.Location = New System.Drawing.Point(136, 64)
         Me.lblDateTo.Name = "lblDateTo"
         Me.lblDateTo.Size = New System.Drawing.Size(65, 13)
         Me.lblDateTo.TabIndex = 1
@@ -1415,7 +1415,7 @@ Partial Class frmConsole
         Me.lblRecords.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblRecords.Location = New System.Drawing.Point(195, 1)
         Me.lblRecords.Name = "lblRecords"
-        Me.lblRecords.Size = New System.Drawing.Size(FRAME_TO_BOTTOM_GAP, 13)
+        Me.lblRecords.Size = New System.Drawing.Size(100, 13)
         Me.lblRecords.TabIndex = 47
         Me.lblRecords.Text = "<TotalRecords>"
         '
@@ -1529,7 +1529,7 @@ Partial Class frmConsole
         Me.cmdSave.Location = New System.Drawing.Point(11, 265)
         Me.cmdSave.Name = "cmdSave"
         Me.cmdSave.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.cmdSave.Size = New System.Drawing.Size(113, SEPARATOR_WIDTH)
+        Me.cmdSave.Size = New System.Drawing.Size(113, 25)
         Me.cmdSave.TabIndex = 28
         Me.cmdSave.Tag = "SLBL0423"
         Me.cmdSave.Text = "Save"
@@ -1628,7 +1628,7 @@ Partial Class frmConsole
         Me.txtMessageBox.ReadOnly = True
         Me.txtMessageBox.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtMessageBox.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.txtMessageBox.Size = New System.Drawing.Size(638, Closed_Renamed)
+        Me.txtMessageBox.Size = New System.Drawing.Size(638, 32)
         Me.txtMessageBox.TabIndex = 45
         Me.txtMessageBox.Text = "Debug message box"
         Me.txtMessageBox.Visible = False
@@ -1723,11 +1723,11 @@ Partial Class frmConsole
         Me.ComboBox1.Cursor = System.Windows.Forms.Cursors.Default
         Me.ComboBox1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboBox1.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.ComboBox1.Location = New System.Drawing.Point(149, Closed_Renamed)
+        Me.ComboBox1.Location = New System.Drawing.Point(149, 32)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ComboBox1.Size = New System.Drawing.Size(112, 22)
-        Me.ComboBox1.TabIndex = BORDER_HEIGHT
+        Me.ComboBox1.TabIndex = 40
         '
         'Label1
         '
@@ -1735,7 +1735,7 @@ Partial Class frmConsole
         Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
         Me.Label1.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Label1.Location = New System.Drawing.Point(19, BORDER_HEIGHT)
+        Me.Label1.Location = New System.Drawing.Point(19, 40)
         Me.Label1.Name = "Label1"
         Me.Label1.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.Label1.Size = New System.Drawing.Size(113, 17)
@@ -1753,7 +1753,7 @@ Partial Class frmConsole
         Me.Label2.Name = "Label2"
         Me.Label2.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.Label2.Size = New System.Drawing.Size(122, 17)
-        Me.Label2.TabIndex = Closed_Renamed
+        Me.Label2.TabIndex = 32
         Me.Label2.Tag = "SLBL0421"
         Me.Label2.Text = "Auto Synchronize"
         '
@@ -1766,7 +1766,7 @@ Partial Class frmConsole
         Me.CheckBox1.Location = New System.Drawing.Point(149, 8)
         Me.CheckBox1.Name = "CheckBox1"
         Me.CheckBox1.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.CheckBox1.Size = New System.Drawing.Size(29, SEPARATOR_WIDTH)
+        Me.CheckBox1.Size = New System.Drawing.Size(29, 25)
         Me.CheckBox1.TabIndex = 31
         Me.CheckBox1.UseVisualStyleBackColor = False
         '
@@ -1789,7 +1789,7 @@ Partial Class frmConsole
         Me.Label5.Cursor = System.Windows.Forms.Cursors.Default
         Me.Label5.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label5.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Label5.Location = New System.Drawing.Point(271, Closed_Renamed)
+        Me.Label5.Location = New System.Drawing.Point(271, 32)
         Me.Label5.Name = "Label5"
         Me.Label5.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.Label5.Size = New System.Drawing.Size(178, 33)
@@ -1806,7 +1806,7 @@ Partial Class frmConsole
         Me.Label6.Name = "Label6"
         Me.Label6.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.Label6.Size = New System.Drawing.Size(94, 17)
-        Me.Label6.TabIndex = SEPARATOR_WIDTH
+        Me.Label6.TabIndex = 25
         Me.Label6.Text = "<Info 31>"
         '
         'Label7
@@ -1818,7 +1818,7 @@ Partial Class frmConsole
         Me.Label7.Location = New System.Drawing.Point(140, 120)
         Me.Label7.Name = "Label7"
         Me.Label7.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Label7.Size = New System.Drawing.Size(113, SEPARATOR_WIDTH)
+        Me.Label7.Size = New System.Drawing.Size(113, 25)
         Me.Label7.TabIndex = 24
         Me.Label7.Text = "<Info 32>"
         '
@@ -1831,7 +1831,7 @@ Partial Class frmConsole
         Me.Label8.Location = New System.Drawing.Point(261, 120)
         Me.Label8.Name = "Label8"
         Me.Label8.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Label8.Size = New System.Drawing.Size(188, SEPARATOR_WIDTH)
+        Me.Label8.Size = New System.Drawing.Size(188, 25)
         Me.Label8.TabIndex = 23
         Me.Label8.Text = "<Info 33>"
         '
@@ -2102,7 +2102,7 @@ Partial Class frmConsole
         Me.ComboBox3.Cursor = System.Windows.Forms.Cursors.Default
         Me.ComboBox3.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboBox3.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.ComboBox3.Location = New System.Drawing.Point(103, BORDER_HEIGHT)
+        Me.ComboBox3.Location = New System.Drawing.Point(103, 40)
         Me.ComboBox3.Name = "ComboBox3"
         Me.ComboBox3.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ComboBox3.Size = New System.Drawing.Size(277, 22)
@@ -2142,7 +2142,7 @@ Partial Class frmConsole
         Me.Label17.AutoSize = True
         Me.Label17.Location = New System.Drawing.Point(9, 140)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(Cancelled, 13)
+        Me.Label17.Size = New System.Drawing.Size(64, 13)
         Me.Label17.TabIndex = 67
         Me.Label17.Text = "Batch Size: "
         '
@@ -2191,7 +2191,7 @@ Partial Class frmConsole
         Me.Label20.Location = New System.Drawing.Point(168, 56)
         Me.Label20.Name = "Label20"
         Me.Label20.Size = New System.Drawing.Size(196, 17)
-        Me.Label20.TabIndex = Cancelled
+        Me.Label20.TabIndex = 64
         '
         'Label21
         '
