@@ -214,7 +214,7 @@ Partial Public Class frmConsole
         sFuncName = "Exit show_Framedetails_info ..."
         Call LogMessage(sFuncName)
         Exit Function
-' Every failure comes out as error number FRAME_TO_BOTTOM_GAP with SLBL0220, and %1 is replaced by
+' Every failure comes out as error number 100 with SLBL0220, and %1 is replaced by
 ' the original description.
 Err_BSSError:
         Dim tmpMethodBase As Reflection.MethodBase
@@ -222,7 +222,7 @@ Err_BSSError:
         Dim sErrSource As String
         sErrSource = "Error at " & tmpMethodBase.Name & " " & Err.Description
         Call WriteErrorToLogfile(sErrSource, 5, False)
-        Err.Raise(FRAME_TO_BOTTOM_GAP, _
+        Err.Raise(100, _
                 "show_Framedetails_info", Replace(GetI18NString("SLBL0220"), "%1", Err.Description))
     End Function
 
@@ -257,7 +257,7 @@ ErrorHandler:
         sErrSource = "Error at " & tmpMethodBase.Name & " " & Err.Description
         Call WriteErrorToLogfile(sErrSource, 5, False)
         oSyncScheduleReader.Close()
-        Err.Raise(FRAME_TO_BOTTOM_GAP, "FillComboListWithSchedules", GetI18NString("SLBL0121"))
+        Err.Raise(100, "FillComboListWithSchedules", GetI18NString("SLBL0121"))
     End Sub
 
     Private Sub FillInfoStringForCurrentRecord()
@@ -300,7 +300,7 @@ ErrorHandler:
         Dim sErrSource As String
         sErrSource = "Error at " & tmpMethodBase.Name & " " & Err.Description
         Call WriteErrorToLogfile(sErrSource, 5, False)
-        Err.Raise(FRAME_TO_BOTTOM_GAP, "FillInfoStringsForSchedule", _
+        Err.Raise(100, "FillInfoStringsForSchedule", _
                   Replace(GetI18NString("SLBL0220"), "%1", Err.Description))
     End Sub
 
@@ -380,7 +380,7 @@ ErrorHandler:
         MsgBox(Err.Description)
         ReadSchedule = False
         oScheduleReader.Close()
-        Err.Raise(FRAME_TO_BOTTOM_GAP, "ReadSchedule", Replace(GetI18NString("SLBL0220"), "%1", Err.Description))
+        Err.Raise(100, "ReadSchedule", Replace(GetI18NString("SLBL0220"), "%1", Err.Description))
 
 
     End Function
@@ -509,7 +509,7 @@ Err_BSSError:
         Dim sErrSource As String
         sErrSource = "Error at " & tmpMethodBase.Name & " " & Err.Description
         Call WriteErrorToLogfile(sErrSource, 5, False)
-        Err.Raise(FRAME_TO_BOTTOM_GAP, _
+        Err.Raise(100, _
                   "UpdateCurrRecordInTableList", Replace(GetI18NString("SLBL0220"), "%1", Err.Description))
     End Sub
 
@@ -581,7 +581,7 @@ Err_BSSError:
         Dim sErrSource As String
         sErrSource = "Error at " & tmpMethodBase.Name & " " & Err.Description
         Call WriteErrorToLogfile(sErrSource, 5, False)
-        Err.Raise(FRAME_TO_BOTTOM_GAP, _
+        Err.Raise(100, _
                   "UpdateCurrRecordInDB", Replace(GetI18NString("SLBL0220"), "%1", Err.Description))
     End Sub
 

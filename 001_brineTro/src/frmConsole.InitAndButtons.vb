@@ -340,7 +340,7 @@ ErrHandler:
 		If Not bOpen Then
 			MsgBox(GetI18NString("SLBL0125"), MsgBoxStyle.Critical)
 			' Raising here sends control to ErrHandler, which logs the error and closes the form.
-			VB.Information.Err.Raise(FRAME_TO_BOTTOM_GAP, , GetI18NString("SLBL0125"))
+			VB.Information.Err.Raise(100, , GetI18NString("SLBL0125"))
 		End If
 		
 		' Define the tree of tables to be synchronized.

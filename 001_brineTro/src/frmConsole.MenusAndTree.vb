@@ -730,9 +730,9 @@ L1:
         Dim FatalError As String = "Error at " & _
             oMethodBase.Name & " " & Err.Description
         WriteErrorToLogfile(FatalError, 5, False)
-        ' The raised error number is FRAME_TO_BOTTOM_GAP, that is 100, and callers see that
+        ' The raised error number is 100, and callers see that
         ' number. The same applies in InsertTreeNode.
-        Err.Raise(FRAME_TO_BOTTOM_GAP, , GetI18NString("SLBL0169"))
+        Err.Raise(100, , GetI18NString("SLBL0169"))
     End Sub
 
     Public Sub InsertTreeNode(ByRef sProductID As String, ByRef ParentNode As String)
@@ -811,7 +811,7 @@ L1:
                                     oMethodBase.Name & " " & Err.Description
         WriteErrorToLogfile(FatalError, 5, False)
 
-        Err.Raise(FRAME_TO_BOTTOM_GAP, "Building UI Tree - ", GetI18NString("SLBL0221"))
+        Err.Raise(100, "Building UI Tree - ", GetI18NString("SLBL0221"))
     End Sub
 
     'InitializeS3Tree
