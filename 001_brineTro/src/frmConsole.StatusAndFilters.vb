@@ -31,7 +31,7 @@ Partial Public Class frmConsole
             ' The sign is dropped, so -10 and 10 select the same days.
             TableRecurinDays = System.Math.Abs(.SchedInfo.ReccurType)
             ' Bit layout: 1 is Sunday, 2 Monday, 4 Tuesday, 8 Wednesday, 16 Thursday, then
-            ' Closed_Renamed for Friday and Cancelled for Saturday. For example, 10 (2 + 8) is due
+            ' 32 Friday and 64 Saturday. For example, 10 (2 + 8) is due
             ' on Monday and Wednesday only.
             Select Case (DayNumOfWeek - 1)
                 Case 0 : If (TableRecurinDays And &H1S) = 1 Then ApplicableForTheDay = True
@@ -39,8 +39,8 @@ Partial Public Class frmConsole
                 Case 2 : If (TableRecurinDays And &H4S) = 4 Then ApplicableForTheDay = True
                 Case 3 : If (TableRecurinDays And &H8S) = 8 Then ApplicableForTheDay = True
                 Case 4 : If (TableRecurinDays And &H10S) = 16 Then ApplicableForTheDay = True
-                Case 5 : If (TableRecurinDays And Closed_Renamed) = Closed_Renamed Then ApplicableForTheDay = True
-                Case 6 : If (TableRecurinDays And Cancelled) = Cancelled Then ApplicableForTheDay = True
+                Case 5 : If (TableRecurinDays And &H20S) = 32 Then ApplicableForTheDay = True
+                Case 6 : If (TableRecurinDays And &H40S) = 64 Then ApplicableForTheDay = True
             End Select
         End With
     End Function
@@ -81,12 +81,12 @@ Partial Public Class frmConsole
                 ConstructReccurString = ConstructReccurString & GetI18NString("SLBL0317")
                 SEndOfWeek = True
             End If
-            If (lReccurValue And Closed_Renamed) = Closed_Renamed Then
+            If (lReccurValue And &H20S) = 32 Then
                 If SEndOfWeek = True Then ConstructReccurString = ConstructReccurString & ", "
                 ConstructReccurString = ConstructReccurString & GetI18NString("SLBL0229")
                 SEndOfWeek = True
             End If
-            If (lReccurValue And Cancelled) = Cancelled Then
+            If (lReccurValue And &H40S) = 64 Then
                 If SEndOfWeek = True Then ConstructReccurString = ConstructReccurString & ", "
                 ConstructReccurString = ConstructReccurString & GetI18NString("SLBL0281")
                 SEndOfWeek = True
