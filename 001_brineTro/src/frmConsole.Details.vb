@@ -562,8 +562,8 @@ Err_BSSError:
         OdbcExecuteNonQuery(sUpdateString)
         If g_Backend = BACKEND_LN Then
             ' This is a separate statement. If it fails, the tstables update above stays in place.
-            sUpdateString = " UPDATE S3BCDetails SET  BCname = " & QuotedString(CStr(TableList(g_lCurrRecord).clientBC))
-            sUpdateString = sUpdateString & ", publisherBC= " & QuotedString(CStr(TableList(g_lCurrRecord).publisherBC))
+            sUpdateString = " UPDATE S3BCDetails SET  BCname = " & QuotedString(TableList(g_lCurrRecord).clientBC)
+            sUpdateString = sUpdateString & ", publisherBC= " & QuotedString(TableList(g_lCurrRecord).publisherBC)
             ' The TableList index is used as the tableid, so the two must match for the right row
             ' to change.
             sUpdateString = sUpdateString & " where tableid=" & g_lCurrRecord

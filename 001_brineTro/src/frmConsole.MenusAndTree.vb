@@ -431,7 +431,7 @@ L1:
             DueForSync = False
             StartTime = FormatDateTime(TableList(i).SchedInfo.SyncStart, DateFormat.ShortTime)
             EndTime = FormatDateTime(TableList(i).SchedInfo.SyncEnd, DateFormat.ShortTime)
-            If Not CBool(TableList(i).AutoSync) Or Not ApplicableForTheDay(i) Then
+            If Not TableList(i).AutoSync Or Not ApplicableForTheDay(i) Then
                 'Automatic Synchronization Disabled.
                 ' do nothing
             Else

@@ -127,7 +127,7 @@ Partial Public Class frmConsole
                     modCommon.TableList(TableID).SchedInfo.ReccurType = CShort(rsTableList.Item("rtyp").ToString)
                     ' TimeValue keeps only the time of day from sttm, and any date part is
                     ' dropped.
-                    modCommon.TableList(TableID).SchedInfo.SyncStart = CDate(TimeValue(rsTableList.Item("sttm").ToString))
+                    modCommon.TableList(TableID).SchedInfo.SyncStart = TimeValue(rsTableList.Item("sttm").ToString)
                     modCommon.TableList(TableID).SchedInfo.SyncStartMethod = CBool(rsTableList.Item("smet").ToString)
                     modCommon.TableList(TableID).SchedInfo.RepeatInterval = CInt(rsTableList.Item("rint").ToString)
                     modCommon.TableList(TableID).SchedInfo.RepeatUnit = CShort(rsTableList.Item("rinu").ToString)
@@ -141,7 +141,7 @@ Partial Public Class frmConsole
                     End If
 
                     modCommon.TableList(TableID).SchedInfo.SyncRepeatMethod = CBool(rsTableList.Item("rmet").ToString)
-                    modCommon.TableList(TableID).SchedInfo.SyncEnd = CDate(TimeValue(rsTableList.Item("entm").ToString))
+                    modCommon.TableList(TableID).SchedInfo.SyncEnd = TimeValue(rsTableList.Item("entm").ToString)
                     modCommon.TableList(TableID).SchedInfo.SyncEndMethod = CBool(rsTableList.Item("emet").ToString)
 				Else
                     modCommon.TableList(TableID).SyncSchedule = vbNullString
