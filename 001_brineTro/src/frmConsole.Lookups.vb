@@ -299,14 +299,14 @@ ErrHnd:
 		If FrameDetails.Visible Then
 			SplitContainerDetails.SplitterDistance = FrameDetails.Height + 10
 		Else
-			If (GridInfo.Rows.Count * BORDER_HEIGHT) > FRAME_TO_BOTTOM_GAP Then
-				If (GridInfo.Rows.Count * BORDER_HEIGHT) > 460 Then
+			If (GridInfo.Rows.Count * 40) > 100 Then
+				If (GridInfo.Rows.Count * 40) > 460 Then
 					SplitContainerDetails.SplitterDistance = 460
 				Else
-					SplitContainerDetails.SplitterDistance = GridInfo.Rows.Count * BORDER_HEIGHT
+					SplitContainerDetails.SplitterDistance = GridInfo.Rows.Count * 40
 				End If
 			Else
-				SplitContainerDetails.SplitterDistance = FRAME_TO_BOTTOM_GAP
+				SplitContainerDetails.SplitterDistance = 100
 			End If
 		End If
 	End Sub
