@@ -17,7 +17,7 @@ Partial Public Class frmConsole
 		HandleSaveDataQuestion()
 		
 		' Backend 5 triggers the job without requiring a client bus component.
-		If g_Backend = 5 Then
+		If g_Backend = BACKEND_SX Then
 			TriggerDataCopyJob(g_lCurrRecord, 1, -1, "")
 		Else
 			If txt_ClientBC.Text.Trim.Length = 0 Then
@@ -52,7 +52,7 @@ ErrHandler:
 		
 		HandleSaveDataQuestion()
 		
-		If g_Backend = 5 Then
+		If g_Backend = BACKEND_SX Then
 			TriggerDataCopyJob(g_lCurrRecord, 2, -1, "")
 		Else
 			If txt_ClientBC.Text.Trim.Length = 0 Then
@@ -88,7 +88,7 @@ ErrHandler:
 		
 		' All field validation below applies only to backend 6. Record 0 under backend 6 only
 		' offers to assign the bus component to the child tables, then leaves without saving.
-		If g_Backend = 6 Then
+		If g_Backend = BACKEND_LN Then
 			If g_lCurrRecord = 0 Then
 				If MsgBox("Assign the bus component to all the tables?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 					AssignClientBCToChilds(TreeTables.SelectedNode.Name)
@@ -199,7 +199,7 @@ ErrHandler:
 		oConsole = Me
 		
 		g_Backend = GetERPBackendVersion()
-		If g_Backend = 6 And PC.ImplimentationType = 2 Then
+		If g_Backend = BACKEND_LN And PC.ImplimentationType = 2 Then
 			MsgBox("BOI implimentation for 'ERP LN' is only supported for eService." & vbCrLf & "Please change the implimentation type to either Business Studio or BOL/BOR", MsgBoxStyle.Critical, Nothing)
 			frmConsoleLoaded = False
 			Exit Sub
@@ -257,7 +257,7 @@ ErrHandler:
 		Call InitalizeRTFControl()
 		
 		
-		If g_Backend = 6 Then
+		If g_Backend = BACKEND_LN Then
 			CreateDataCopyInstance()
 			mAlerts.Visible = False
             mSerial.Checked = True
@@ -383,7 +383,7 @@ ErrHandler:
 		' These lines must stay after the earlier menu setup. For backend 6 they re-show the logs
 		' and Java server menus hidden above, and show Synchronize for product 1028 even though
 		' the product switch hid it.
-		If g_Backend = 6 Then
+		If g_Backend = BACKEND_LN Then
 			Call InitalizeDebugMenu()
 			PopulateBCCombo(1)
 			PopulateBCCombo(2)

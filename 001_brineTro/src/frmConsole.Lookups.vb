@@ -159,7 +159,7 @@ Partial Public Class frmConsole
                 If PC.ldbp = CStr(1) Then
                     sSQL = "SELECT TSTABLES.ERPTABLEID, TSTABLES.ERPTABLEIDBOLBOR, TSTABLES.BDENAMEBOLBOR, TSTABLES.ERPTABLEIDBSTUDIO, TSTABLES.BDENAMEBSTUDIO, TSTABLES.TABLENAME, TSTABLES.IN_USE, TSTABLES.REQD, TSTABLES.CSCH, TSTABLES.LUTM, TSTABLES.FILTERFLAG, TSTABLES.TABLEID, TSTABLES.PRODUCTID, TSTABLES.UPD_SWITCH, TSTABLES.ERP_VER, TSTABLES.I_CNT, TSTABLES.U_CNT, TSTABLES.D_CNT, TSTABLES.E_CNT, TSTABLES.BATCHSIZE, TSTABLES.PCFLAG, TSTABLES.GROUPED, TSTABLES.LASTPL, TSTABLES.BDETYPE, TSTABLES.SYNCFLAG,TSTABLES.MinBatchSize,TSTABLES.MaxBatchSize,TSTABLES.DestinationTimeout,TSTABLES.SyncTimeout,tsi18ntext.text, tstreenodes.nodekey, tssyncschedule.* "
                     ''if backend is SQL then added Bcname and publisherBC
-                    If g_Backend = 6 And sProductID <> "4010" Then
+                    If g_Backend = BACKEND_LN And sProductID <> "4010" Then
                         sSQL = sSQL & ", S3bcdetails.BCname,  S3bcdetails.publisherBC "
                     End If
                     sSQL = sSQL & " FROM (tstables inner join tstreenodes "
@@ -178,20 +178,20 @@ Partial Public Class frmConsole
                     ' filters group before the outer joins.
                     sSQL = sSQL & "LEFT JOIN tsi18ntext ON tstreenodes.label = tsi18ntext.label ) "
                     sSQL = sSQL & "LEFT JOIN tssyncschedule  ON tstables.csch = tssyncschedule.csch "
-                    If g_Backend = 6 And sProductID <> "4010" Then
+                    If g_Backend = BACKEND_LN And sProductID <> "4010" Then
                         sSQL = sSQL & "LEFT JOIN S3bcdetails on tstables.tableid = S3bcdetails.tableid"
                     End If
                 ElseIf PC.ldbp = CStr(2) Then
                     sSQL = "SELECT TSTABLES.ERPTABLEID, TSTABLES.ERPTABLEIDBOLBOR, TSTABLES.BDENAMEBOLBOR, TSTABLES.ERPTABLEIDBSTUDIO, TSTABLES.BDENAMEBSTUDIO, TSTABLES.TABLENAME, TSTABLES.IN_USE, TSTABLES.REQD, TSTABLES.CSCH, TSTABLES.LUTM, TSTABLES.FILTERFLAG, TSTABLES.TABLEID, TSTABLES.PRODUCTID, TSTABLES.UPD_SWITCH, TSTABLES.ERP_VER, TSTABLES.I_CNT, TSTABLES.U_CNT, TSTABLES.D_CNT, TSTABLES.E_CNT, TSTABLES.BATCHSIZE, TSTABLES.PCFLAG, TSTABLES.SYNCFLAG, TSTABLES.GROUPED, TSTABLES.LASTPL, TSTABLES.BDETYPE,TSTABLES.MinBatchSize,TSTABLES.MaxBatchSize,TSTABLES.DestinationTimeout,TSTABLES.SyncTimeout, tstables.lastPL,tsi18ntext.text , tstreenodes.nodekey, tssyncschedule.* "
 
-                    If g_Backend = 6 And sProductID <> "4010" Then
+                    If g_Backend = BACKEND_LN And sProductID <> "4010" Then
                         sSQL = sSQL & ", S3bcdetails.BCname,  S3bcdetails.publisherBC "
                     End If
 
 
                     sSQL = sSQL & "FROM tstables, tstreenodes, tsi18ntext, tssyncschedule "
 
-                    If g_Backend = 6 And sProductID <> "4010" Then
+                    If g_Backend = BACKEND_LN And sProductID <> "4010" Then
                         sSQL = sSQL & ", s3bcdetails "
                     End If
 
@@ -201,7 +201,7 @@ Partial Public Class frmConsole
                     ' The (+) marks keep tstables rows that have no label text or no schedule,
                     ' matching the LEFT JOINs of the ldbp "1" branch.
                     sSQL = sSQL & "AND tstreenodes.label = tsi18ntext.label(+) AND tstables.csch = tssyncschedule.csch(+) "
-                    If g_Backend = 6 And sProductID <> "4010" Then
+                    If g_Backend = BACKEND_LN And sProductID <> "4010" Then
                         sSQL = sSQL & "AND tstables.tableid = S3bcdetails.tableid(+)"
                     End If
 

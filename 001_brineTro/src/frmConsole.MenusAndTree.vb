@@ -54,7 +54,7 @@ Partial Public Class frmConsole
             'Save the values into the TSPCidMaster and TSJcJobCtl table if any changes were made
             HandleSaveDataQuestion()
             ' Initialize the In Use Flags so they do not block any records on shut down
-            If g_Backend = 6 Then ' added for Web Services
+            If g_Backend = BACKEND_LN Then ' added for Web Services
                 ' Back end 6 resets the in-use flags once the exit is confirmed below, instead of
                 ' checking for pending jobs. The pending-job check applies only to other back ends.
             Else
@@ -71,7 +71,7 @@ Partial Public Class frmConsole
                 ' scheduled copy starts between that check and the close.
                 tmrSyncScheduleMonitor.Enabled = False
                 ' Initialize the In Use Flags so they do not block any records on shut down
-                If g_Backend = 6 Then ' added for Web Services
+                If g_Backend = BACKEND_LN Then ' added for Web Services
                     InitializeInUseFlags()
                 Else
                     If AreAnyRemoteJobsPending() Or CopyJobsAreinProgress() Then
@@ -156,7 +156,7 @@ L1:
 
 StopServer:
         ' This runs whether or not the form finished loading.
-        If g_Backend = 6 Then
+        If g_Backend = BACKEND_LN Then
             ' Close the socket connection
             StopJavaServer()
             oThreadXMLProcessor = Nothing
@@ -238,7 +238,7 @@ L1:
         On Error GoTo L1
         ' Back end 5 queues a copy of all tables. Other back ends act only while serial sync is
         ' on; otherwise the click does nothing.
-        If g_Backend = 5 Then
+        If g_Backend = BACKEND_SX Then
             HandleSaveDataQuestion()
             TriggerDataCopyJob(SYNCHRONIZE_ALL_ESR_TABLES, 1, -1, "")
         Else
@@ -374,7 +374,7 @@ L1:
         ' Copy All Tables menu and command button will be disabled if
         ' serial synch is disabled. For LN this is true only.
         ' For BSS it is still enabled.
-        If g_Backend = 6 Then
+        If g_Backend = BACKEND_LN Then
             mFulldata.Enabled = mSerial.Checked
         End If
 
@@ -584,7 +584,7 @@ L1:
         ' if the picked item is the root, then display the details
         'Conditions for Expanding Root node:  This code will be executed only on S4 and when we select non childed node
         'which might be various levels of a hierachy
-        If g_Backend = 6 And Not CurNode.Parent Is Nothing Then
+        If g_Backend = BACKEND_LN And Not CurNode.Parent Is Nothing Then
 
             GridInfo.Visible = False
             FrameDetails.Visible = True
@@ -687,7 +687,7 @@ L1:
         mLogin.Checked = False
         If ReadSetting_TimerStatus() Then mSync_Click(mSync, New System.EventArgs())
         ' On LN the queue is always on (frmConsole_Initalize disables the menu item).
-        If ReadSetting_TableQueueTimerStatus() Or g_Backend = 6 Then mSerial_Click(mSerial, New System.EventArgs())
+        If ReadSetting_TableQueueTimerStatus() Or g_Backend = BACKEND_LN Then mSerial_Click(mSerial, New System.EventArgs())
         If ReadSetting_SavePass() Then
             If ReadSetting_AutoLogin() Then mLogin_Click(mLogin, New System.EventArgs())
         Else

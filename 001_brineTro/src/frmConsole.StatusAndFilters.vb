@@ -289,7 +289,7 @@ ErrorHandler:
 
         ' Backend 6 also compares batch size, timeouts, client and publisher components and the
         ' exclude flag, and skips the filter checks below.
-        If g_Backend = 6 Then
+        If g_Backend = BACKEND_LN Then
             If LastNodeWasTableNode = True Then
                 If CheckAutoSync.Checked <> holdCheckAutoSync Or StrComp(holdComboScheduleText, ComboSchedule.Text) <> 0 Or StrComp(holdClientBuscomponent, txt_ClientBC.Text) <> 0 Or StrComp(holdpublisher, txt_pubBC.Text) <> 0 Or StrComp(holdBatchsize, txtBatchSize.Text) <> 0 Or StrComp(holdDestTimeout, txtDestinationTimeout.Text) <> 0 Or StrComp(holdSyncTimeout, txtSyncTimeout.Text) <> 0 Or holdSyncFlag <> chkSyncFlag.Checked Then
                     DataIsChanged = True
@@ -367,7 +367,7 @@ ErrorHandler:
             TableList(g_lCurrRecord).ExcludeFromSync = False
         End If
 
-        If g_Backend = 6 Then
+        If g_Backend = BACKEND_LN Then
             holdBatchsize = TableList(g_lCurrRecord).BatchSize
             holdDestTimeout = TableList(g_lCurrRecord).DestinationTimeout
             holdSyncTimeout = TableList(g_lCurrRecord).SyncTimeout

@@ -60,7 +60,7 @@ Partial Public Class frmConsole
                 ' TableID holds a string, and Option Strict Off converts it to the TableList
                 ' index. A non-numeric id raises and ends in errorhandler.
                 TableID = rsTableList.Item("TableID").ToString
-				If g_Backend = 6 Then
+				If g_Backend = BACKEND_LN Then
                     If iImplementationType = modCommon.IMPLEMENTATION_TYPE.BOLBOR Then
                         modCommon.TableList(TableID).ERPTableID = Trim(rsTableList.Item("ERPTableIDBOLBOR").ToString & "")
                     Else
@@ -95,7 +95,7 @@ Partial Public Class frmConsole
 				
                 modCommon.TableList(TableID).ExcludeFromSync = rsTableList.Item("SyncFlag")
 
-				If g_Backend = 6 Then
+				If g_Backend = BACKEND_LN Then
 					If Not IsDBNull(rsTableList.Item("lastPL")) Then
                         modCommon.TableList(TableID).LastPL = rsTableList.Item("lastPL")
 					Else
@@ -310,7 +310,7 @@ errorhandler:
 
         ' Backend 6 shows BDE, client component and publish columns in place of the async and
         ' status columns.
-        If (g_Backend = 6) Then
+        If (g_Backend = BACKEND_LN) Then
             GridInfo.Columns.Add("GCTable", "BDE Name")
             GridInfo.Columns.Add("GCTableName", GetI18NString("SLBL0301"))
             GridInfo.Columns.Add("GCSchd", GetI18NString("SLBL0283"))
@@ -422,7 +422,7 @@ errorhandler:
             End If
 
             Dim sAsync As String
-            If g_Backend = 6 Then
+            If g_Backend = BACKEND_LN Then
                 ' For backend 6 this column shows pcFlag, and otherwise it shows AutoSync.
                 If (modCommon.TableList(TableID).pcFlag) Then
                     sAsync = GetI18NString("SLBL0452")
