@@ -125,7 +125,7 @@ L1:
             oSrvSynInstanceHandler = Nothing
 
             'Save the window size/position as the user exits
-            UpdatePC(2)
+            UpdatePC(UI_SETTINGS)
 
             'To Save the pstartup settings Read Sars_control function for SynchLUN masterconfig configuration,
             If Len(LoginFileName) = 0 Then
