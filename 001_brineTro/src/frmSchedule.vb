@@ -350,7 +350,7 @@ frmSchedule_FormClosed_Error:
     holdComboSMethod = vbNullString
     holdComboRMethod = vbNullString
     holdComboEMethod = vbNullString
-    holdRecurrenceType = FULLTABLE
+    holdRecurrenceType = 0
 
     txtDesc.Text = vbNullString
     txtInterval.Text = "0"
@@ -567,7 +567,7 @@ frmSchedule_FormClosed_Error:
             ' This is reached when no option is checked, as after InitializeHoldVariables. It
             ' returns 0, which equals the initial holdRecurrenceType, so a blank form does not
             ' count as changed.
-            DetermineRecurrenceType = FULLTABLE
+            DetermineRecurrenceType = 0
         End If
     End Function
 
