@@ -381,15 +381,13 @@ L0:
             End Select
             
             GetSyncObjectStatusBOLBOR = status
-            ' The Catch branch returns "---" and releases the manager as well.
-            oRM.releaseAll()
-            oRM.close()
             
             oRunStatus = Nothing
-            oRM = Nothing
             
         Catch ex As Exception
             GetSyncObjectStatusBOLBOR = "---"
+        Finally
+            ' The manager is released whether the status was read or not.
             If Not oRM Is Nothing Then
                 oRM.releaseAll()
                 oRM.close()
