@@ -53,11 +53,9 @@ Partial Public Class frmConsole
 
             'Save the values into the TSPCidMaster and TSJcJobCtl table if any changes were made
             HandleSaveDataQuestion()
-            ' Initialize the In Use Flags so they do not block any records on shut down
-            If g_Backend = BACKEND_LN Then ' added for Web Services
-                ' Back end 6 resets the in-use flags once the exit is confirmed below, instead of
-                ' checking for pending jobs. The pending-job check applies only to other back ends.
-            Else
+            ' Back end 6 resets the in-use flags once the exit is confirmed below, instead of
+            ' checking for pending jobs. The pending-job check applies only to other back ends.
+            If g_Backend <> BACKEND_LN Then
                 If AreAnyRemoteJobsPending() Or CopyJobsAreinProgress() Then
                     vb.MsgBox(GetI18NString("SLBL0255"), vb.MsgBoxStyle.Information)
                     eventArgs.Cancel = True
@@ -736,7 +734,6 @@ L1:
     End Sub
 
     Public Sub InsertTreeNode(ByRef sProductID As String, ByRef ParentNode As String)
-        Dim iCount As Integer
         Dim oSavedTreeNode As TreeNode
         Dim oNewNode As TreeNode = Nothing
 
@@ -788,10 +785,7 @@ L1:
             oSavedTreeNode = oNewNode.Clone
 
             ' Add the children to the tree
-            While iCount = 0
-                InsertTreeNode(sProductID, oNewNode.Name)
-                iCount = iCount + 1
-            End While
+            InsertTreeNode(sProductID, oNewNode.Name)
 
             ' Restore the state of oNewNode
             InsertTreeNode(sProductID, oSavedTreeNode.Name)
